@@ -1,0 +1,4 @@
+Partial Public Class NormeBexHome
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,65 @@
+Partial Class NormeBexHome
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_General_Manufacturer As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_General_Model As System.Windows.Forms.Label
+    Friend WithEvents lbl_General_SupportURL As System.Windows.Forms.Label
+    Friend WithEvents lbl_General_SupportsPhone As System.Windows.Forms.Label
+    Friend WithEvents lbl_General_SupportsHour As System.Windows.Forms.Label
+    Friend WithEvents lbl_General_Manufacturer As System.Windows.Forms.Label
+    Friend WithEvents gb_General_UserData As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_General_ECVN As System.Windows.Forms.CheckBox
+    Friend WithEvents cbo_General_SetupLanguage As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_General_SetupLanguage As System.Windows.Forms.Label
+    Friend WithEvents txt_General_Split6 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_General_Split5 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_General_Split4 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_General_Split3 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_General_Split2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_General_Split1 As System.Windows.Forms.TextBox
+    Friend WithEvents chk_General_AEULA As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_General_SPK As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_General_SAA As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_General_PK As System.Windows.Forms.Label
+    Friend WithEvents tp_OOBE As System.Windows.Forms.TabPage
+    Friend WithEvents gr_OOBE As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_OOBE_DisableAutoDaylightTimeSet As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_OOBE_PYPC As System.Windows.Forms.Label
+    Friend WithEvents chk_OOBE_SkipUserOOBE As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_OOBE_NL As System.Windows.Forms.Label
+    Friend WithEvents chk_OOBE_SkipMachineOOBE As System.Windows.Forms.CheckBox
+    Friend WithEvents cbo_OOBE_NL As System.Windows.Forms.ComboBox
+    Friend WithEvents chk_OOBE_HideWirelessSetupInOOBE As System.Windows.Forms.CheckBox
+    Friend WithEvents cbo_OOBE_PYPC As System.Windows.Forms.ComboBox
+    Friend WithEvents chk_OOBE_HideEULAPage As System.Windows.Forms.CheckBox
+    Friend WithEvents tp_Region As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_Regional_Note As System.Windows.Forms.Label
+    Friend WithEvents grb_Regional As System.Windows.Forms.GroupBox
+    Friend WithEvents rb_Regional_Specify As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_Regional_Prompt As System.Windows.Forms.RadioButton
+    Friend WithEvents cbo_Regional_UserLocale As System.Windows.Forms.ComboBox
+    Friend WithEvents cbo_Regional_TimeZone As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_Regional_KeyBoardLang As System.Windows.Forms.Label
+    Friend WithEvents cbo_Regional_UILanguage As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_Regional_UserLocale As System.Windows.Forms.Label
+    Friend WithEvents lbl_Regional_UILanguage As System.Windows.Forms.Label
+    Friend WithEvents cbo_Regional_KeyboardLang As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_General_TimeZone As System.Windows.Forms.Label
+    Friend WithEvents tbp_Customization As System.Windows.Forms.TabPage
+    Friend WithEvents btn_customization_apply As System.Windows.Forms.Button
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tp_ScreenSaver As System.Windows.Forms.TabPage
+    Friend WithEvents btn_ScreenSaver_SAD As System.Windows.Forms.Button
+    Friend WithEvents lbl_ScreenSaver_Note As System.Windows.Forms.Label
+    Friend WithEvents btn_ScreenSaver_Remove As System.Windows.Forms.Button
+    Friend WithEvents btn_ScreenSaver_Add As System.Windows.Forms.Button
+    Friend WithEvents lv_ScreenSaver As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader38 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader39 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lbl_ScreenSaver As System.Windows.Forms.Label
+    Friend WithEvents tp_Themes As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_Themes_Note As System.Windows.Forms.Label
+    Friend WithEvents lbl_Themes_Preview As System.Windows.Forms.Label
+    Friend WithEvents cbo_Themes_Frame As System.Windows.Forms.ComboBox
+
+End Class

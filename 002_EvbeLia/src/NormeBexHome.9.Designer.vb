@@ -1,0 +1,59 @@
+Partial Class NormeBexHome
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_Browse As System.Windows.Forms.Button
+    Friend WithEvents cbo_home_browse As System.Windows.Forms.ComboBox
+    Friend WithEvents tb_Mediasounds As System.Windows.Forms.TabPage
+    Friend WithEvents cbo_Mediasounds As System.Windows.Forms.ComboBox
+    Friend WithEvents ColumnHeader63 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader64 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader65 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lv_mediasounds As ColorListView
+    Friend WithEvents ColumnHeader66 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents pb_Home As System.Windows.Forms.ProgressBar
+    Friend WithEvents llbl_NewVersion As System.Windows.Forms.LinkLabel
+    Friend WithEvents lbl_split_note As System.Windows.Forms.Label
+    Friend WithEvents bgw_Mount As System.ComponentModel.BackgroundWorker
+    Friend WithEvents cbo_services_preset As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_services_preset As System.Windows.Forms.Label
+    Friend WithEvents tp_CustomReg As System.Windows.Forms.TabPage
+    Friend WithEvents btn_customreg_Edit As System.Windows.Forms.Button
+    Friend WithEvents btn_Customreg_save As System.Windows.Forms.Button
+    Friend WithEvents rtxt_Customreg As System.Windows.Forms.RichTextBox
+    Friend WithEvents btn_customreg_clear As System.Windows.Forms.Button
+    Friend WithEvents btn_customreg_browse As System.Windows.Forms.Button
+    Friend WithEvents txt_customreg_browse As System.Windows.Forms.TextBox
+    Friend WithEvents cbo_Wallpaper_position As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_wallpaper_position As System.Windows.Forms.Label
+    Friend WithEvents picb_wallpaper_position As System.Windows.Forms.PictureBox
+    Friend WithEvents btn_components_revert As System.Windows.Forms.Button
+    Friend WithEvents btn_tweaks_revert As System.Windows.Forms.Button
+    Friend WithEvents lbl_log_info As System.Windows.Forms.Label
+    Friend WithEvents lbl_screensaver_note2 As System.Windows.Forms.Label
+    Friend WithEvents txt_CustomIcon As System.Windows.Forms.TextBox
+    Friend WithEvents btn_Customicon As System.Windows.Forms.Button
+    Friend WithEvents gb_logonscreen_icon As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_customization_logonscreen As System.Windows.Forms.TextBox
+    Friend WithEvents cbo_home_setPriority As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_home_setPriority As System.Windows.Forms.Label
+    Friend WithEvents cbo_Log_setPriority As System.Windows.Forms.ComboBox
+    Friend WithEvents rb_log_Optimize As System.Windows.Forms.RadioButton
+    Friend WithEvents cbo_task_Settings As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_task_Settings As System.Windows.Forms.Label
+    Friend WithEvents llbl_gadgets_here As System.Windows.Forms.LinkLabel
+    Friend WithEvents pic_Gadgets_refresh As System.Windows.Forms.PictureBox
+    Friend WithEvents bgw_OptimizeBoot As System.ComponentModel.BackgroundWorker
+    Friend WithEvents chk_home_SytemRestore As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_refresh As System.Windows.Forms.Button
+    Friend WithEvents ColumnHeader67 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents txt_application_switch As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_application_switch As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader68 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btn_export As System.Windows.Forms.Button
+    Friend WithEvents pic_task_refresh As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_Log_note As System.Windows.Forms.Label
+    Friend WithEvents btn_mul_updates As System.Windows.Forms.Button
+    Friend WithEvents bgw_Deletion As System.ComponentModel.BackgroundWorker
+    Friend WithEvents btn_App_inst As System.Windows.Forms.Button
+
+End Class
