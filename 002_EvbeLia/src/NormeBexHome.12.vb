@@ -35,7 +35,7 @@ Partial Public Class NormeBexHome
             Next
         Next
     End Sub
-    Private Sub disableListitem3(ByVal str_temp() As String)
+    Private Sub disableListitem3(ByVal ParamArray str_temp() As String)
         For Each lv_temp As ListView In New Object() {lv_ControlPanel_Add, lv_ControlPanel_Remove, lv_Desktop, lv_Desktop_Taskbar, lv_Explorer_Context, lv_Explorer_Shortcuts, lv_Explorer_Views, lv_Services, lv_System, lv_VisualEffects, lv_InternetExplorer, lv_MediaCenter}
             For Each str_search As String In str_temp
                 ' These five names disable their whole tab page, in addition to removing matching

@@ -151,7 +151,7 @@ Partial Public Class NormeBexHome
     ''' Lines are read with the same stop rule as the tree reader. Full mode rebuilds the list from
     ''' scratch, and the other modes only update rows whose text already exists.
     ''' </summary>
-    Private Function setListView_from_inf(ByRef stream_temp As StreamReader, ByRef lv As ListView, ByVal isfull As Boolean)
+    Private Function setListView_from_inf(ByRef stream_temp As StreamReader, ByRef lv As ListView, Optional ByVal isfull As Boolean = False)
         Dim st As String = stream_temp.ReadLine
         If isfull Then
             lv.Items.Clear()

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents ThumbnailPicture As System.Windows.Forms.PictureBox
     Friend WithEvents TitleLabel As System.Windows.Forms.Label
     Friend WithEvents StatusLabel As System.Windows.Forms.Label
-    Friend WithEvents SizeLabel As System.Windows.Forms.Label
+    Friend SizeLabel As System.Windows.Forms.Label
     Friend WithEvents DateLabel As System.Windows.Forms.Label
     Friend WithEvents PathLabel As System.Windows.Forms.Label
     Friend WithEvents AuthorLabel As System.Windows.Forms.Label

@@ -146,33 +146,33 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents _controlPanelViewComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _controlPanelViewLabel As System.Windows.Forms.Label
     ''' <summary>
-    ''' These tweak lists are declared as ExtendedListView rather than ListView. Code that casts,
+    ''' These tweak lists are declared as ColorListView rather than ListView. Code that casts,
     ''' replaces or builds these fields must use that type.
     ''' </summary>
-    Friend WithEvents _controlPanelAddListView As ExtendedListView
+    Friend WithEvents _controlPanelAddListView As ColorListView
     Friend WithEvents _controlPanelColumnHeader43 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _controlPanelColumnHeader44 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _controlPanelRemoveComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _controlPanelRemoveListView As ExtendedListView
+    Friend WithEvents _controlPanelRemoveListView As ColorListView
     Friend WithEvents _controlPanelColumnHeader37 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _controlPanelColumnHeader40 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _desktopTabPage As System.Windows.Forms.TabPage
-    Friend WithEvents _desktopTaskbarListView As ExtendedListView
+    Friend WithEvents _desktopTaskbarListView As ColorListView
     Friend WithEvents _desktopColumnHeader52 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _desktopColumnHeader53 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _desktopComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _desktopListView As ExtendedListView
+    Friend WithEvents _desktopListView As ColorListView
     Friend WithEvents _desktopColumnHeader47 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _desktopColumnHeader48 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _explorerTabPage As System.Windows.Forms.TabPage
-    Friend WithEvents _explorerShortcutsListView As ExtendedListView
+    Friend WithEvents _explorerShortcutsListView As ColorListView
     Friend WithEvents _explorerShortcutsColumnHeader30 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _explorerShortcutsColumnHeader31 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _explorerContextListView As ExtendedListView
+    Friend WithEvents _explorerContextListView As ColorListView
     Friend WithEvents _explorerContextColumnHeader28 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _explorerContextColumnHeader29 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _explorerViewComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _explorerViewsListView As ExtendedListView
+    Friend WithEvents _explorerViewsListView As ColorListView
     Friend WithEvents _explorerViewsColumnHeader26 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _explorerViewsColumnHeader27 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _securityTabPage As System.Windows.Forms.TabPage
@@ -185,27 +185,27 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents _servicesTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _serviceComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents _servicesTextBox As System.Windows.Forms.RichTextBox
-    Friend WithEvents _servicesListView As ExtendedListView
+    Friend WithEvents _servicesListView As ColorListView
     Friend WithEvents _servicesColumnHeader24 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _servicesColumnHeader25 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _systemTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _systemComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _systemListView As ExtendedListView
+    Friend WithEvents _systemListView As ColorListView
     Friend WithEvents _systemColumnHeader45 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _systemColumnHeader46 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _visualEffectsTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _visualEffectsComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _visualEffectsListView As ExtendedListView
+    Friend WithEvents _visualEffectsListView As ColorListView
     Friend WithEvents _visualEffectsColumnHeader32 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _visualEffectsColumnHeader33 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _internetExplorerTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _internetExplorerComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _internetExplorerListView As ExtendedListView
+    Friend WithEvents _internetExplorerListView As ColorListView
     Friend WithEvents _internetExplorerColumnHeader41 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _internetExplorerColumnHeader42 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _mediaCenterTabPage As System.Windows.Forms.TabPage
     Friend WithEvents _mediaCenterComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents _mediaCenterListView As ExtendedListView
+    Friend WithEvents _mediaCenterListView As ColorListView
     Friend WithEvents _mediaCenterColumnHeader50 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _mediaCenterColumnHeader51 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _unattendedTabPage As System.Windows.Forms.TabPage
@@ -437,7 +437,7 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents _mediaSoundsColumnHeader63 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _mediaSoundsColumnHeader64 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _mediaSoundsColumnHeader65 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents _mediaSoundsListView As ExtendedListView
+    Friend WithEvents _mediaSoundsListView As ColorListView
     Friend WithEvents _mediaSoundsColumnHeader66 As System.Windows.Forms.ColumnHeader
     ''' <summary>
     ''' Setting ProgressBar.Value outside Minimum to Maximum throws ArgumentOutOfRangeException,
@@ -545,9 +545,9 @@ Partial Public NotInheritable Class MainForm
     Friend WithEvents _hddLabelLabel As System.Windows.Forms.Label
     Friend WithEvents _hddNoteLabel As System.Windows.Forms.Label
     ''' <summary>
-    ''' The field is declared as HddConfigListView, so anything assigned to it must be of that type.
+    ''' The field is declared as ListViewColoredHeaders, so anything assigned to it must be of that type.
     ''' </summary>
-    Friend WithEvents _hddConfigListView As HddConfigListView
+    Friend WithEvents _hddConfigListView As ListViewColoredHeaders
     Friend WithEvents _hddConfigColumnHeader69 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _hddConfigColumnHeader70 As System.Windows.Forms.ColumnHeader
     Friend WithEvents _hddConfigColumnHeader71 As System.Windows.Forms.ColumnHeader
