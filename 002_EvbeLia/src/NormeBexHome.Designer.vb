@@ -644,7 +644,6 @@ Partial Class NormeBexHome
         'TbP_RTSevenLite
         '
         Me.TbP_RTSevenLite.Controls.Add(Me.tbc_NormeBex)
-        Me.TbP_RTSevenLite.ImageKey = "Home.png"
         Me.TbP_RTSevenLite.Location = New System.Drawing.Point(4, 24)
         Me.TbP_RTSevenLite.Name = "TbP_RTSevenLite"
         Me.TbP_RTSevenLite.Padding = New System.Windows.Forms.Padding(3)
