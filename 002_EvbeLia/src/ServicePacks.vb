@@ -1,0 +1,3 @@
+Public Class ServicePacks
+
+End Class
