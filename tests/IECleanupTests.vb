@@ -10,7 +10,7 @@ Public Class IECleanupTests
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
         Try
             Assert.False(p.WaitForExit(4000), "the notice should keep the program open")
-            Dim answer = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""RT Seven Lite Information"" windowfocus key --window %1 Return") With {.UseShellExecute = False})
+            Dim answer = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name ""Information$"" windowfocus key --window %1 Return") With {.UseShellExecute = False})
             answer.WaitForExit(15000)
             Assert.True(p.WaitForExit(15000), "the program should end when the notice is closed")
         Finally
