@@ -1,0 +1,151 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports Xunit
+
+' Features Removal tab (J16): the two trees, the removal at Commit, Secure files and the greyed tweak rows.
+' The form is built without Load (its startup checks end the process); the tables Load fills are given a few rows.
+' Paths use "\" as the program does, so run with MONO_IOMAP=all (.ci/run).
+Public Class FeaturesTests
+    Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "features_" & Guid.NewGuid.ToString("N")) & "/"
+
+    Private Function NewForm() As EvbeLia.NormeBexHome
+        Dim f As New EvbeLia.NormeBexHome()
+        f.temp = root
+        f.MountDir = root & "RT_Mount"
+        f.OSFolder = root & "DVD"
+        f.m_Image_defult = "en-US"
+        f.ht_Features.Add("InboxGames", "Games")
+        f.ht_Features.Add("Chess", "Chess Titans")
+        f.ht_Features.Add("TelnetClient", "Telnet Client")
+        f.ht_RegServices.Add("Fax", {"0", "Fax", "Enables you to send and receive faxes", "Lag_033"})
+        f.ht_RegServices.Add("Spooler", {"0", "Print Spooler", "Loads files to memory for later printing", "Lag_076"})
+        Return f
+    End Function
+
+    Private Sub Image(ParamArray files() As String)
+        Directory.CreateDirectory(root & "RT_Mount/Windows/Winsxs")
+        Directory.CreateDirectory(root & "RT_Mount/Windows/System32")
+        For Each f As String In files
+            If f.EndsWith("/") Then
+                Directory.CreateDirectory(root & "RT_Mount/" & f)
+            Else
+                Directory.CreateDirectory(Path.GetDirectoryName(root & "RT_Mount/" & f))
+                File.WriteAllText(root & "RT_Mount/" & f, "x")
+            End If
+        Next
+    End Sub
+
+    Private Shared Function [Call](f As Object, name As String, ParamArray args() As Object) As Object
+        Return f.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+    End Function
+
+    Private Shared Function Ctl(f As Object, name As String) As Object
+        Return f.GetType.GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    Private Shared Function Node(tv As TreeView, name As String) As TreeNode
+        Dim found = tv.Nodes.Find(name, True)
+        Return If(found.Length > 0, found(0), Nothing)
+    End Function
+
+    <Fact>
+    Public Sub TreesAreFilledPrunedByTheImageAndTickingGreysDependentRows()
+        Image("Windows/System32/calc.exe", "Windows/notepad.exe", "Windows/System32/wusa.exe", "Windows/System32/gameux.dll",
+              "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/", "Windows/inf/1394.inf")
+        Dim f = NewForm()
+        Try
+            [Call](f, "add_Features")
+            ' tv_Features: one node per ht_Features key, games grouped under InboxGames.
+            Assert.Equal("Games", Node(Ctl(f, "tv_Features"), "InboxGames").Text)
+            Assert.Same(Node(Ctl(f, "tv_Features"), "InboxGames"), Node(Ctl(f, "tv_Features"), "Chess").Parent)
+            ' tv_PermanentlyRemove: categories, labels, prefixed vendors, and the services of ht_RegServices.
+            Assert.Equal("Accessories", Node(Ctl(f, "tv_PermanentlyRemove"), "Calculator").Parent.Name)
+            Assert.Contains("calc.exe", CStr(Node(Ctl(f, "tv_PermanentlyRemove"), "Calculator").Tag(1)))
+            Assert.Equal("NVIDIA", Node(Ctl(f, "tv_PermanentlyRemove"), "D_NVIDIA").Text)
+            Assert.Equal("Print Spooler", Node(Ctl(f, "tv_PermanentlyRemove"), "Spooler").Text)
+            Assert.Equal("Services", Node(Ctl(f, "tv_PermanentlyRemove"), "Spooler").Parent.Name)
+
+            ' Every name checkPermanentlyremove looks up is there; it keeps only what the image holds.
+            Ctl(f, "lv_Explorer_Context").Items.Add(New ListViewItem({"Open With Notepad", "Default"}))
+            Ctl(f, "lv_Services").Items.Add(New ListViewItem({"Windows Update", "Manual"}))
+            [Call](f, "checkPermanentlyremove")
+            For Each kept In {"Calculator", "Notepad", "wuauserv", "InboxGames", "Chess", "1394 Driver", "Accessories", "Drivers"}
+                Assert.NotNull(Node(Ctl(f, "tv_PermanentlyRemove"), kept))
+            Next
+            For Each gone In {"Paint", "Hearts", "Language Packs", "Services", "Modem"}
+                Assert.Null(Node(Ctl(f, "tv_PermanentlyRemove"), gone))
+            Next
+
+            ' Ticking a component greys the tweak rows that depend on it; unticking restores them.
+            Node(Ctl(f, "tv_PermanentlyRemove"), "Notepad").Checked = True
+            Node(Ctl(f, "tv_PermanentlyRemove"), "wuauserv").Checked = True
+            Assert.Equal(Drawing.Color.Gray, Ctl(f, "lv_Explorer_Context").FindItemWithText("Open With Notepad").ForeColor)
+            Assert.Equal(Drawing.Color.Gray, Ctl(f, "lv_Services").FindItemWithText("Windows Update").ForeColor)
+            Node(Ctl(f, "tv_PermanentlyRemove"), "Notepad").Checked = False
+            Assert.Equal(Drawing.Color.Black, Ctl(f, "lv_Explorer_Context").FindItemWithText("Open With Notepad").ForeColor)
+        Finally
+            f.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CommitRemovesTickedComponentsAndServicesButKeepsSecureFiles()
+        Image("Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Windows/System32/mspaint.exe", "Windows/notepad.exe",
+              "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/",
+              "Program Files/Microsoft Games/Chess/Chess.exe", "Windows/inf/1394.inf", "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1/")
+        ' The Secure files dialog reads the image's "windows\system32"; these links give this image that spelling too.
+        CreateSymlink(root & "RT_Mount/windows", "Windows")
+        CreateSymlink(root & "RT_Mount/Windows/system32", "System32")
+        For Each svc In {"Fax", "Spooler"}
+            Registry.LocalMachine.CreateSubKey("NormeBex1\ControlSet001\services\" & svc).Close()
+        Next
+        Dim f = NewForm()
+        Try
+            [Call](f, "add_Features")
+            For Each ticked In {"Calculator", "Paint", "Chess", "1394 Driver", "Fax"}
+                Node(Ctl(f, "tv_PermanentlyRemove"), ticked).Checked = True
+            Next
+
+            ' Secure files: when the dialog shows, mspaint.exe is put in its list and it is answered OK.
+            Dim forms = Type.GetType("EvbeLia.My.MyProject, EvbeLia").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            Dim sf As Form = forms.GetType.GetProperty("savefiles").GetValue(forms)
+            AddHandler sf.Shown, Sub()
+                                     CType(Ctl(sf, "lb_securefiles_list"), ListBox).Items.Add("mspaint.exe")
+                                     sf.DialogResult = DialogResult.OK
+                                 End Sub
+            [Call](f, "btn_components_securefiles_Click", f, EventArgs.Empty)
+
+            ' The Commit steps of the Components task (14.vb); the removal runs on bgw_Deletion as permanentlyRemove1 starts it.
+            f.check_wimgapi = Nothing
+            CType(Ctl(f, "bgw_Deletion"), System.ComponentModel.BackgroundWorker).RunWorkerAsync()
+            Dim waited = Stopwatch.StartNew()
+            Do While f.check_wimgapi Is Nothing And waited.Elapsed.TotalSeconds < 60
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.NotNull(f.check_wimgapi)
+            [Call](f, "permanentlyremove_services")
+            [Call](f, "Copysecurefiles")
+
+            For Each gone In {"Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Program Files/Microsoft Games/Chess", "Windows/inf/1394.inf",
+                              "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1", "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none"}
+                Assert.False(File.Exists(root & "RT_Mount/" & gone) Or Directory.Exists(root & "RT_Mount/" & gone), gone)
+            Next
+            Assert.True(File.Exists(root & "RT_Mount/Windows/System32/mspaint.exe"), "a Secure file stays")
+            Assert.True(File.Exists(root & "RT_Mount/Windows/notepad.exe"), "an unticked component stays")
+            Assert.Null(Registry.LocalMachine.OpenSubKey("NormeBex1\ControlSet001\services\Fax"))
+            Assert.NotNull(Registry.LocalMachine.OpenSubKey("NormeBex1\ControlSet001\services\Spooler"))
+        Finally
+            f.Dispose()
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex1\ControlSet001\services\Spooler", False)
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
+    Private Shared Sub CreateSymlink(link As String, target As String)
+        Process.Start(New ProcessStartInfo("ln", "-s """ & target & """ """ & link & """") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+End Class
