@@ -2,6 +2,9 @@ Imports System.Diagnostics
 Imports System.Drawing
 Imports System.IO
 
+' The tests share Mono's registry store and the temp folder, so they run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Makes a small Windows-7-like setup folder with wimlib-imagex: sources/install.wim (two images whose
 ''' XML carries NAME, DESCRIPTION, FLAGS and WINDOWS ARCH, EDITIONID, LANGUAGES, VERSION),
