@@ -147,8 +147,8 @@ Partial Public Class NormeBexHome
                     picb_log_processingimage.Location = New Point(10, 85)
                 End If
                 DisableFeatures()
-                If Filex.Exists(temp & "RT_mount\Windows\winsxs\pending.xml") Then
-                    File.Delete(temp & "RT_mount\Windows\winsxs\pending.xml")
+                If Filex.Exists(temp & "RT_Mount\Windows\winsxs\pending.xml") Then
+                    File.Delete(temp & "RT_Mount\Windows\winsxs\pending.xml")
                     If Directory.Exists(temp & "RT_Mount\Windows\eHome") Then
                         Dim newShortcut As New CreateShortcut(temp & "RT_Mount\ProgramData\Microsoft\Windows\Start Menu\Programs\Windows Media Center.lnk", "%windir%\ehome\ehshell.exe", "%windir%\ehome", "Opens your home entertainment option for digital and on-demand media, including TV, movies, music and pictures.")
                     End If

@@ -167,7 +167,7 @@ Partial Public Class NormeBexHome
             ' image.
             strLogo = pic_general_Logo.Tag.ToString().Split(New Char() {"\"c})
             registrykey1.SetValue("Logo", "C:\Windows\System32\oobe\" + strLogo(strLogo.Length - 1), RegistryValueKind.String)
-            System.IO.File.Copy(pic_general_Logo.Tag, temp + "RT_mount\Windows\System32\oobe\" + strLogo(strLogo.Length - 1), True)
+            System.IO.File.Copy(pic_general_Logo.Tag, temp + "RT_Mount\Windows\System32\oobe\" + strLogo(strLogo.Length - 1), True)
         End If
         registrykey1.SetValue("Manufacturer", txt_General_Manufacturer.Text.Trim(), RegistryValueKind.String)
         registrykey1.SetValue("SupportURL", txt_General_SupportURL.Text.Trim(), RegistryValueKind.String)

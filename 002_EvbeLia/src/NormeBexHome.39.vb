@@ -17,11 +17,11 @@ Partial Public Class NormeBexHome
         Dim fs As FileStream = Nothing
         Try
             ' temp is joined to the path with no separator, so it must end with a backslash. For
-            ' example, a temp of "C:\Work\" gives "C:\Work\RT_mount\Windows\System32\RTSLCS.dll".
-            If Filex.Exists(temp & "RT_mount\Windows\System32\RTSLCS.dll") Then
-                File.Delete(temp & "RT_mount\Windows\System32\RTSLCS.dll")
+            ' example, a temp of "C:\Work\" gives "C:\Work\RT_Mount\Windows\System32\RTSLCS.dll".
+            If Filex.Exists(temp & "RT_Mount\Windows\System32\RTSLCS.dll") Then
+                File.Delete(temp & "RT_Mount\Windows\System32\RTSLCS.dll")
             End If
-            fs = New FileStream(temp & "RT_mount\Windows\System32\RTSLCS.dll", FileMode.Create, FileAccess.Write)
+            fs = New FileStream(temp & "RT_Mount\Windows\System32\RTSLCS.dll", FileMode.Create, FileAccess.Write)
             Dim s As New StreamWriter(fs)
             ' With AutoFlush on, each line reaches the FileStream as soon as it is written. That
             ' is why closing only fs in the Finally block is enough to keep all written lines. It

@@ -297,12 +297,12 @@ Partial Public Class NormeBexHome
             Else
                 temp = txt_home_changetemp.Text.Trim()
             End If
-            MountDir = temp + "RT_mount"
+            MountDir = temp + "RT_Mount"
         Else
             btn_home_changetemp.Enabled = False
             txt_home_changetemp.Enabled = False
             temp = Path.GetTempPath()
-            MountDir = temp + "RT_mount"
+            MountDir = temp + "RT_Mount"
         End If
     End Sub
 
@@ -315,7 +315,7 @@ Partial Public Class NormeBexHome
         Else
             temp = Path.GetTempPath()
         End If
-        MountDir = temp + "RT_mount"
+        MountDir = temp + "RT_Mount"
     End Sub
 
     ''' <summary>
