@@ -401,6 +401,17 @@ Partial Public Class NormeBexHome
         AddUser.ShowDialog()
     End Sub
 
+    Private Sub btn_General_Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_General_Browse.Click
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.Filter = "Bitmap (*.bmp)|*.BMP"
+        OpenFileDialog1.Multiselect = False
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Tag is the logo path that Add_reg_UnAttented and MakeXML read at Commit.
+            pic_general_Logo.Image = Drawing.Image.FromFile(OpenFileDialog1.FileName).GetThumbnailImage(102, 90, Nothing, IntPtr.Zero)
+            pic_general_Logo.Tag = OpenFileDialog1.FileName
+        End If
+    End Sub
+
     Private Sub txt_more_temp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_more_temp.TextChanged
         ' Once the user edits the text, any error tooltip left by Validating is hidden.
         txt_more_tooltip.Hide(txt_more_temp)
