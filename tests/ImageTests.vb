@@ -1,0 +1,74 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+
+' Loading an image and saving it back (J1, J21 step 12): NormeBexHome's own members on TestImage's setup folder.
+' The form is built without Load (its startup checks end the process). Paths use "\" as the program does, so run
+' with MONO_IOMAP=all (.ci/run).
+Public Class ImageTests
+
+    Private Shared Function [Call](f As Object, name As String, ParamArray args() As Object) As Object
+        Return f.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
+    End Function
+
+    Private Shared Function WimDir(wim As String, index As Integer) As String
+        Dim psi As New ProcessStartInfo("wimlib-imagex", "dir """ & wim & """ " & index) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(psi)
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ListsDetailsMountsAndCommitsTheChosenImage()
+        Dim folder = TestImage.MakeSetupFolder()
+        Dim f As New EvbeLia.NormeBexHome()
+        f.temp = folder & "_temp/"
+        f.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
+        Dim wim = folder & "\sources\install.wim"
+        Try
+            ' The list SelectOSIndex shows: one radio per image, named by its index.
+            f.OSDetails = [Call](f, "getImageName", wim)
+            Assert.Equal({"Windows 7 HOMEPREMIUM", "Windows 7 ULTIMATE"}, f.OSDetails)
+            Using dialog As New EvbeLia.SelectOSIndex(f.OSDetails)
+                Assert.Equal("Windows 7 ULTIMATE", dialog.Controls.Find("2", True)(0).Text)
+            End Using
+            Dim details As String = [Call](f, "getImageDetails", wim, "2")
+            Assert.Equal({"OS Name: Windows 7 ULTIMATE", "OS Description: Windows 7 ULTIMATE", "Architecture: x86", "Default Language: en-US", "Edition: Ultimate"}, details.Split(vbLf))
+            Assert.Equal("en-US", f.m_Image_defult)
+            Assert.False(f.image_is_64)
+            Assert.Equal("Ultimate", f.OSFlag)
+
+            ' Mounting goes through bgw_Mount (wimgapi); Commit's UnMountImage writes the change back into image 2 only.
+            Directory.CreateDirectory(f.temp & "RT_Mount")
+            [Call](f, "mountImage", f.temp & "RT_Mount", wim, 2)
+            Assert.True(f.check_wimgapi)
+            Assert.True(File.Exists(f.temp & "RT_Mount/Windows/System32/calc.exe"))
+            File.WriteAllText(f.temp & "RT_Mount/Windows/System32/added.txt", "added")
+            File.Delete(f.temp & "RT_Mount/Windows/notepad.exe")
+            [Call](f, "UnMountImage", f.temp & "RT_Mount", wim, 2, True)
+            Assert.Empty(Directory.GetFileSystemEntries(f.temp & "RT_Mount"))
+            Dim image2 = WimDir(folder & "/sources/install.wim", 2)
+            Assert.Contains("/Windows/System32/added.txt", image2)
+            Assert.DoesNotContain("/Windows/notepad.exe", image2)
+            Assert.Contains("/Windows/notepad.exe", WimDir(folder & "/sources/install.wim", 1))
+        Finally
+            Directory.Delete(folder, True)
+            If Directory.Exists(f.temp) Then Directory.Delete(f.temp, True)
+        End Try
+    End Sub
+
+    ' A folder without sources\install.wim: no image list (MountingImage reports "OS image is bad") and no details.
+    <Fact>
+    Public Sub FolderWithoutInstallWimGivesNoImages()
+        Dim folder = Path.Combine(Path.GetTempPath(), "NoWim_" & Path.GetRandomFileName())
+        Directory.CreateDirectory(folder & "/sources")
+        Dim f As New EvbeLia.NormeBexHome()
+        Try
+            Assert.Null([Call](f, "getImageName", folder & "\sources\install.wim"))
+            Assert.Equal("", [Call](f, "getImageDetails", folder & "\sources\install.wim", "1"))
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class
