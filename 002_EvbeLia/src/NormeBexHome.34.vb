@@ -453,9 +453,10 @@ Partial Public Class NormeBexHome
                     System.IO.Directory.CreateDirectory(temp & "RT_Split\sources")
                     Dim _itemarray As String()
                     _itemarray = System.IO.Directory.GetFiles(temp & "RT_ISO", "*.swm")
+                    Array.Sort(_itemarray)
                     For i As Integer = 0 To _itemarray.Length - 1
                         Dim itempath As String = _itemarray(i)
-                        Dim item As String() = itempath.Split("\")
+                        Dim item As String() = itempath.Split(Path.DirectorySeparatorChar)
                         ' install.swm is the first part. It is moved into the full copy of the
                         ' install folder, and that copy becomes the first ISO. Every other part
                         ' goes alone into RT_Split\sources and gets an ISO of its own.

@@ -281,7 +281,7 @@ Partial Public Class NormeBexHome
         Finally
             ' Runs on every path, including Exit Sub. The recorder handed to the worker is not
             ' released here.
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(disc_Erase)
+            If System.Runtime.InteropServices.Marshal.IsComObject(disc_Erase) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(disc_Erase)
         End Try
     End Sub
 
@@ -298,7 +298,7 @@ Partial Public Class NormeBexHome
         With procinfo.StartInfo
             .FileName = "robocopy.exe"
             If isusb Then
-                .Arguments = """" & src & """ """ & des & """ /MIR"""
+                .Arguments = """" & src & """ """ & des & """ /MIR"
             Else
                 ' For non-USB copies, Sources\install.wim is left out of the mirror.
                 .Arguments = """" & src & """ """ & des & """ /MIR /XF """ & src & "\Sources\install.wim"""
@@ -456,7 +456,7 @@ Partial Public Class NormeBexHome
         Finally
             ' disc_Recorder points at the combo item's recorder, so only the format object is
             ' released here.
-            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(disc_formatdata)
+            If System.Runtime.InteropServices.Marshal.IsComObject(disc_formatdata) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(disc_formatdata)
         End Try
     End Sub
 End Class

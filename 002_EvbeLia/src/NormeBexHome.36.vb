@@ -38,7 +38,7 @@ Partial Public Class NormeBexHome
                 Finally
                     ' A new format object is created for each drive and released each time, even
                     ' when the drive is skipped or throws.
-                    Marshal.FinalReleaseComObject(disc_formatdata)
+                    If Marshal.IsComObject(disc_formatdata) Then Marshal.FinalReleaseComObject(disc_formatdata)
                 End Try
 
             Next
@@ -49,7 +49,7 @@ Partial Public Class NormeBexHome
             End If
         Catch ex As Exception
             ' The disc master is released only when the enumeration as a whole fails.
-            Marshal.FinalReleaseComObject(disc_master)
+            If Marshal.IsComObject(disc_master) Then Marshal.FinalReleaseComObject(disc_master)
         End Try
     End Sub
     ''' <summary>
@@ -127,7 +127,7 @@ Partial Public Class NormeBexHome
                 btn_iso_Option.Enabled = True
             Finally
                 ' Released even when a dialog or eject call throws.
-                Marshal.FinalReleaseComObject(disc_formatdata)
+                If Marshal.IsComObject(disc_formatdata) Then Marshal.FinalReleaseComObject(disc_formatdata)
             End Try
         End If
 
@@ -203,7 +203,7 @@ Partial Public Class NormeBexHome
             bgw_Imapi_Write.CancelAsync()
         Finally
             ' The format object is released on every path, whether the write succeeded or threw.
-            Marshal.FinalReleaseComObject(disc_formatdata)
+            If Marshal.IsComObject(disc_formatdata) Then Marshal.FinalReleaseComObject(disc_formatdata)
             ' The write path always ends with daemon_process True, and the erase path always ends
             ' with it False.
             daemon_process = True
