@@ -49,6 +49,29 @@ Public Module TestImage
         Return folder
     End Function
 
+    ''' <summary>
+    ''' Makes the files a user picks on the Customization tab, in a folder of their own (returned with a
+    ''' trailing "/"): Sky.theme, whose [VisualStyles] Path names the style folder Sky beside it, the gadget
+    ''' folder Weather.gadget, the wallpapers sky.jpg and hill.jpg, logon.jpg and big.jpg (over the logon
+    ''' screen's 250 KB), Bubbles.scr, a document, a song, a sound and a replacement imageres.dll and
+    ''' explorerframe.dll.
+    ''' </summary>
+    Public Function MakeCustomizationFiles() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "Custom_" & Path.GetRandomFileName()) & "/"
+        Write(folder, "Sky.theme", "[Control Panel\Desktop]" & vbCrLf & "Wallpaper=%SystemRoot%\Web\Wallpaper\Windows\sky.jpg" & vbCrLf & vbCrLf &
+              "[VisualStyles]" & vbCrLf & "Path=%ResourceDir%\Themes\Sky\Sky.msstyles" & vbCrLf & vbCrLf & "[boot]" & vbCrLf & "SCRNSAVE.EXE=" & vbCrLf)
+        For Each f In {"Sky/Sky.msstyles", "Weather.gadget/gadget.xml", "Bubbles.scr", "notes.txt", "song.mp3", "ding.wav", "imageres.dll", "explorerframe.dll"}
+            Placeholder(folder, f)
+        Next
+        For Each jpg In {"sky.jpg", "hill.jpg", "logon.jpg"}
+            Using bmp As New Bitmap(jpg.Length, 4)
+                bmp.Save(folder & jpg, Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        File.WriteAllBytes(folder & "big.jpg", File.ReadAllBytes(folder & "logon.jpg").Concat(New Byte(256000) {}).ToArray)
+        Return folder
+    End Function
+
     Private Sub Placeholder(root As String, name As String)
         Write(root, name, "placeholder for " & name & vbLf)
     End Sub

@@ -33,7 +33,7 @@ Partial Public Class NormeBexHome
             If File.Exists(item_ScreenSaver.Text.Trim) Then
                 ' The target name is the text after the last backslash, for example "C:\a\b.scr"
                 ' becomes "b.scr".
-                Dim splitSS() As String = item_ScreenSaver.SubItems.Item(0).Text.Split("\")
+                Dim splitSS() As String = item_ScreenSaver.SubItems.Item(0).Text.Split("\"c, "/"c)
                 If Not Directory.Exists(temp & "RT_Mount\Windows\System32") Then Directory.CreateDirectory(temp & "RT_Mount\Windows\System32")
                 If Filex.Exists(temp & "RT_Mount\Windows\System32\" & splitSS(splitSS.Length - 1)) Then
 
@@ -52,7 +52,7 @@ Partial Public Class NormeBexHome
         Next
         For Each item_WallPaper As ListViewItem In lv_WallPaper.Items
             increment = sw_ProgressBar.Elapsed.TotalSeconds
-            Dim splitSS() As String = item_WallPaper.SubItems.Item(0).Text.Split("\")
+            Dim splitSS() As String = item_WallPaper.SubItems.Item(0).Text.Split("\"c, "/"c)
             If item_WallPaper.BackColor <> Color.SkyBlue Then
                 If File.Exists(item_WallPaper.Text.Trim) Then
                     If Not Directory.Exists(temp & "RT_Mount\Windows\Web\Wallpaper\Windows") Then Directory.CreateDirectory(temp & "RT_Mount\Windows\Web\Wallpaper\Windows")
@@ -90,7 +90,7 @@ Partial Public Class NormeBexHome
                         ' InStrRev returns a 1-based position, which equals the 0-based index just
                         ' after the last backslash. For example, "D:\t\a.theme" gives 5, and
                         ' Substring(5) is "a.theme".
-                        registrykey1.SetValue("InstallTheme", "C:\Windows\resources\Themes\" & item_themes.Text.Replace("(Already installed)", "").Trim.Substring(InStrRev(item_themes.Text, "\")), RegistryValueKind.String)
+                        registrykey1.SetValue("InstallTheme", "C:\Windows\resources\Themes\" & item_themes.Text.Replace("(Already installed)", "").Trim.Substring(InStrRev(item_themes.Text.Replace("/", "\"), "\")), RegistryValueKind.String)
                         registrykey1.SetValue("InstallVisualStyle", item_themes.Tag.ToString, RegistryValueKind.String)
                         registrykey1.Close()
                         '----------------------------------------------
@@ -107,7 +107,7 @@ Partial Public Class NormeBexHome
                         registrykey1.Close()
                     End If
                 End If
-                Dim splitTheme() As String = item_themes.SubItems(0).Text.Split("\")
+                Dim splitTheme() As String = item_themes.SubItems(0).Text.Split("\"c, "/"c)
                 If Not Directory.Exists(temp & "RT_Mount\Windows\Resources\Themes") Then Directory.CreateDirectory(temp & "RT_Mount\Windows\Resources\Themes")
                 If Filex.Exists(item_themes.Text.Trim) Then
                     If Filex.Exists(temp & "RT_Mount\Windows\Resources\Themes\" & splitTheme(splitTheme.Length - 1)) Then
@@ -116,7 +116,7 @@ Partial Public Class NormeBexHome
                     File.Copy(item_themes.Text.Trim, temp & "RT_Mount\Windows\Resources\Themes\" & splitTheme(splitTheme.Length - 1), True)
 
                     If Not item_themes.SubItems(0).Tag Is Nothing Then
-                        splitTheme = item_themes.SubItems(0).Tag.ToString.Split("\")
+                        splitTheme = item_themes.SubItems(0).Tag.ToString.Split("\"c, "/"c)
                         ' An existing visual style folder in the image is left as is and not
                         ' recopied.
                         If Not Directory.Exists(temp & "RT_Mount\Windows\Resources\Themes\" & splitTheme(splitTheme.Length - 1)) Then
@@ -132,7 +132,7 @@ Partial Public Class NormeBexHome
         For Each item_Gadgets As ListViewItem In lv_Gadgets.Items
             increment = sw_ProgressBar.Elapsed.TotalSeconds
             If Directory.Exists(item_Gadgets.Text.Trim) Then
-                Dim splitGadget() As String = item_Gadgets.SubItems.Item(0).Text.Split("\")
+                Dim splitGadget() As String = item_Gadgets.SubItems.Item(0).Text.Split("\"c, "/"c)
                 If Not Directory.Exists(temp & "RT_Mount\Program Files\Windows Sidebar\Gadgets") Then
                     Directory.CreateDirectory(temp & "RT_Mount\Program Files\Windows Sidebar\Gadgets")
                 End If
@@ -172,7 +172,7 @@ Partial Public Class NormeBexHome
         For Each item_Documents As ListViewItem In lv_Customization_Documents.Items
             increment = sw_ProgressBar.Elapsed.TotalSeconds
             If File.Exists(item_Documents.Text.Trim) Then
-                Dim splitDocuments() As String = item_Documents.SubItems.Item(0).Text.Split("\")
+                Dim splitDocuments() As String = item_Documents.SubItems.Item(0).Text.Split("\"c, "/"c)
 
                 If Not Directory.Exists(temp & "RT_Mount\Users\Public\Documents") Then
                     Directory.CreateDirectory(temp & "RT_Mount\Users\Public\Documents")
@@ -190,7 +190,7 @@ Partial Public Class NormeBexHome
         For Each item_SampleMus As ListViewItem In lv_Customization_SampleMus.Items
             increment = sw_ProgressBar.Elapsed.TotalSeconds
             If File.Exists(item_SampleMus.Text.Trim) Then
-                Dim splitSampleMus() As String = item_SampleMus.SubItems.Item(0).Text.Split("\")
+                Dim splitSampleMus() As String = item_SampleMus.SubItems.Item(0).Text.Split("\"c, "/"c)
 
                 If Not Directory.Exists(temp & "RT_Mount\Users\Public\Music\Sample Music") Then
                     Directory.CreateDirectory(temp & "RT_Mount\Users\Public\Music\Sample Music")
@@ -292,7 +292,7 @@ Partial Public Class NormeBexHome
                         Dim yes_Nothing As Boolean = True
                         For Each item_ScreenSaver As ListViewItem In lv_ScreenSaver.Items
                             If item_ScreenSaver.BackColor = Color.SkyBlue Then
-                                Dim SplitSS As String() = item_ScreenSaver.Text.Replace("(Already installed)", "").Trim.Split("\")
+                                Dim SplitSS As String() = item_ScreenSaver.Text.Replace("(Already installed)", "").Trim.Split("\"c, "/"c)
                                 ' Points the theme at the chosen screensaver by file name only.
                                 ' That file was copied into System32 earlier.
                                 outFile.WriteLine("SCRNSAVE.EXE=%SystemRoot%\system32\" & SplitSS(SplitSS.Length - 1))

@@ -170,7 +170,7 @@ Partial Public Class NormeBexHome
                                     ' backslash, so this keeps the theme's folder with its
                                     ' trailing separator. Example: "D:\t\my.theme" plus "Aero"
                                     ' gives "D:\t\Aero".
-                                    str = LSet(FileName, InStrRev(FileName, "\")) & str
+                                    str = LSet(FileName, InStrRev(FileName.Replace("/", "\"), "\")) & str
                                     If Directory.Exists(str) Then
                                         li = New ListViewItem(FileName)
                                         li.SubItems(0).Tag = str

@@ -401,7 +401,9 @@ Partial Public Class NormeBexHome
             OpenFileDialog1.Filter = "Sound (*.wav)|*.WAV"
             OpenFileDialog1.Multiselect = False
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Dim wmp = New System.Windows.Media.MediaPlayer
+                ' Late bound: the method then also compiles where WPF (PresentationCore) is missing, as under
+                ' Mono, so the other entries of the combo still work; there this line throws instead.
+                Dim wmp As Object = Activator.CreateInstance(System.Type.GetType("System.Windows.Media.MediaPlayer, PresentationCore, Version=4.0.0.0, Culture=neutral, PublicKeyToken=31bf3856ad364e35", True))
                 Dim FileNameURL = New System.Uri(OpenFileDialog1.FileName)
                 wmp.Open(FileNameURL)
                 ' MediaPlayer.Open returns before the file is loaded, and NaturalDuration has no

@@ -262,35 +262,35 @@ Partial Public Class NormeBexHome
             If Not tsmi_Default_1.Tag Is Nothing Then
                 ' The name is the last path segment after " (Already installed)" is removed. For
                 ' example, "C:\g\Clock.gadget (Already installed)" gives "Clock.gadget".
-                default_1 = tsmi_Default_1.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c})
+                default_1 = tsmi_Default_1.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c, "/"c})
                 sw.WriteLine("[Section " & line & "]")
                 sw.WriteLine("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\" & default_1(default_1.Length - 1))
                 sw.WriteLine("PrivateSetting_Enabled=true")
                 line = line + 1
             End If
             If Not tsmi_Default_2.Tag Is Nothing Then
-                default_2 = tsmi_Default_2.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c})
+                default_2 = tsmi_Default_2.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c, "/"c})
                 sw.WriteLine("[Section " & line & "]")
                 sw.WriteLine("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\" & default_2(default_2.Length - 1))
                 sw.WriteLine("PrivateSetting_Enabled=true")
                 line = line + 1
             End If
             If Not tsmi_Default_3.Tag Is Nothing Then
-                default_3 = tsmi_Default_3.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c})
+                default_3 = tsmi_Default_3.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c, "/"c})
                 sw.WriteLine("[Section " & line & "]")
                 sw.WriteLine("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\" & default_3(default_3.Length - 1))
                 sw.WriteLine("PrivateSetting_Enabled=true")
                 line = line + 1
             End If
             If Not tsmi_Default_4.Tag Is Nothing Then
-                default_4 = tsmi_Default_4.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c})
+                default_4 = tsmi_Default_4.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c, "/"c})
                 sw.WriteLine("[Section " & line & "]")
                 sw.WriteLine("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\" & default_4(default_4.Length - 1))
                 sw.WriteLine("PrivateSetting_Enabled=true")
                 line = line + 1
             End If
             If Not tsmi_Default_5.Tag Is Nothing Then
-                default_5 = tsmi_Default_5.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c})
+                default_5 = tsmi_Default_5.Tag.ToString().Replace("(Already installed)", "").Trim().Split(New Char() {"\"c, "/"c})
                 sw.WriteLine("[Section " & line & "]")
                 sw.WriteLine("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\" & default_5(default_5.Length - 1))
                 sw.WriteLine("PrivateSetting_Enabled=true")

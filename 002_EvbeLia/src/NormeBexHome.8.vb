@@ -433,7 +433,7 @@ Partial Public Class NormeBexHome
                                         clear()
                                         Exit Sub
                                     End If
-                                    Dim folderParts() As String = OSFolder.Split("\"c)
+                                    Dim folderParts() As String = OSFolder.Split("\"c, "/"c)
                                     Dim destPath As String = FolderBrowserDialog1.SelectedPath
                                     ' A trailing backslash is added so the folder name can be
                                     ' appended. For example, "D:\work" becomes "D:\work\".
