@@ -79,7 +79,7 @@ Partial Public Class NormeBexHome
                         ' -aoa overwrites existing files and -y answers every prompt, so 7-Zip
                         ' never waits for input. Only the .txt files inside the .msu are
                         ' extracted.
-                        .Arguments = "x """ & pName & """ *.txt -aoa -y -o" & """" & temp
+                        .Arguments = "x """ & pName & """ *.txt -aoa -y -o" & """" & temp & """"
                         .CreateNoWindow = True
                         .RedirectStandardOutput = True
                         .RedirectStandardError = True

@@ -24,7 +24,7 @@ Partial Public Class NormeBexHome
                     ' temp must end with a separator, because update.mum is later opened as temp &
                     ' "update.mum". Here that last character is dropped so the destination is the
                     ' folder itself.
-                    .Arguments = Chr(34) & LP_file & Chr(34) & " -F:update.mum " & """" & temp.Remove(temp.Length - 1, 1)
+                    .Arguments = Chr(34) & LP_file & Chr(34) & " -F:update.mum " & """" & temp.Remove(temp.Length - 1, 1) & """"
                     .CreateNoWindow = True
                     .RedirectStandardOutput = True
                     .RedirectStandardError = False
@@ -150,7 +150,7 @@ Partial Public Class NormeBexHome
                     If Not li.Tag Is Nothing Then
                         ' The package name comes from the item's Tag, while the folders deleted
                         ' below are named after the item's Text.
-                        procinfo.StartInfo.Arguments = "/Image:" & Chr(34) & MountDir & Chr(34) & " /Remove-Package /Packagename:" & Chr(34) & li.Tag.ToString
+                        procinfo.StartInfo.Arguments = "/Image:" & Chr(34) & MountDir & Chr(34) & " /Remove-Package /Packagename:" & Chr(34) & li.Tag.ToString & Chr(34)
                         procinfo.Start()
                         process_priority()
                         Do
@@ -307,13 +307,13 @@ Partial Public Class NormeBexHome
                 System.IO.File.Delete(temp & "RT_Mount\Windows\setup\scripts\SetupComplete.cmd")
             End If
             If Not Directory.Exists(temp & "RT_Mount\Windows\setup\scripts") Then
-                Directory.CreateDirectory(temp & "RT_Mount\Windows\setup\scripts")
+                Directory.CreateDirectory(temp & "RT_Mount\Windows\Setup\scripts")
             End If
 
 
             ' OpenOrCreate does not truncate, so the earlier delete is what keeps a longer
             ' previous script from leaving a stale tail.
-            Dim fstr As New FileStream(temp & "RT_Mount\Windows\setup\scripts\SetupComplete.cmd", FileMode.OpenOrCreate, FileAccess.Write)
+            Dim fstr As New FileStream(temp & "RT_Mount\Windows\Setup\scripts\SetupComplete.cmd", FileMode.OpenOrCreate, FileAccess.Write)
             Dim sw As New StreamWriter(fstr)
             Dim x As Integer = 1
 

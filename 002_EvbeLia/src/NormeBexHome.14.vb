@@ -36,8 +36,8 @@ Partial Public Class NormeBexHome
                     ' The last path segment becomes the target name, e.g. "D:\Apps\setup.exe"
                     ' gives "setup.exe". Two entries with the same file name share one copied
                     ' file, and the later copy overwrites the earlier.
-                    Dim folders() As String = lvt.SubItems(2).Text.Split("\")
-                    System.IO.File.Copy(lvt.SubItems(2).Text, temp & "RT_Mount\Windows\setup\scripts\" & folders(folders.Length - 1), True)
+                    Dim folders() As String = lvt.SubItems(2).Text.Split("\"c, "/"c)
+                    System.IO.File.Copy(lvt.SubItems(2).Text, temp & "RT_Mount\Windows\Setup\scripts\" & folders(folders.Length - 1), True)
                     sw.WriteLine(lvt.SubItems(0).Text & "=C:\Windows\setup\scripts\" & folders(folders.Length - 1) & "$" & lvt.SubItems(1).Text)
                 Next
 
@@ -52,7 +52,7 @@ Partial Public Class NormeBexHome
                     ' start, that yields "png", so the target is RT_LOGO.png.
                     If pic_App_inst.Tag.ToString.ToLower.Trim <> (temp & "RT_Mount\Windows\setup\scripts\RT_LOGO." & pic_App_inst.Tag.ToString.Substring(InStrRev(pic_App_inst.Tag, ".", -1))).ToLower.Trim Then
                         Filex.Exists(pic_App_inst.Tag)
-                        File.Copy(pic_App_inst.Tag, temp & "RT_Mount\Windows\setup\scripts\RT_LOGO." & pic_App_inst.Tag.ToString.Substring(InStrRev(pic_App_inst.Tag, ".", -1)), True)
+                        File.Copy(pic_App_inst.Tag, temp & "RT_Mount\Windows\Setup\scripts\RT_LOGO." & pic_App_inst.Tag.ToString.Substring(InStrRev(pic_App_inst.Tag, ".", -1)), True)
 
                     End If
                 End If
@@ -290,7 +290,7 @@ Partial Public Class NormeBexHome
                     procinfo = New Process
                     procinfo.StartInfo.FileName = "reg.exe"
                     With procinfo.StartInfo
-                        .Arguments = "Load HkLM\NormeBex " & """" & MountDir & "\windows\system32\config\software"
+                        .Arguments = "Load HkLM\NormeBex " & """" & MountDir & "\windows\system32\config\software"""
                         .CreateNoWindow = True
                         .UseShellExecute = False
                         .RedirectStandardOutput = False

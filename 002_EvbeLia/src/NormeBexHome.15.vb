@@ -366,13 +366,13 @@ Partial Public Class NormeBexHome
                     n = n + 1
                     If i = 1 Then 'Packages
                         procinfo.StartInfo.Arguments = "/Image:" + """" + MountDir + """" + " " + _
-                                 "/Add-Package" + " /PackagePath:" + """" + lvi.SubItems(0).Text
+                                 "/Add-Package" + " /PackagePath:" + """" + lvi.SubItems(0).Text + """"
                     Else 'Drivers
                         ' Driver rows colored Peru are skipped, but they still count in the "n of
                         ' total" label.
                         If lvi.BackColor <> Color.Peru Then
                             procinfo.StartInfo.Arguments = "/Image:" + """" + MountDir + """" + " " + _
-                                 "/Add-Driver" + " /Driver:" + """" + lvi.SubItems(0).Text
+                                 "/Add-Driver" + " /Driver:" + """" + lvi.SubItems(0).Text + """"
                         Else
                             GoTo killprocess
                         End If

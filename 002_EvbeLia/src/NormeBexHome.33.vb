@@ -37,7 +37,7 @@ Partial Public Class NormeBexHome
                 .RedirectStandardOutput = False
                 .UseShellExecute = False
             End With
-            procinfo.StartInfo.Arguments = "/Image:""" & MountDir & """ /Remove-Package /Packagename:""" & lvi.Tag.ToString
+            procinfo.StartInfo.Arguments = "/Image:""" & MountDir & """ /Remove-Package /Packagename:""" & lvi.Tag.ToString & """"
             procinfo.Start()
             ' DoEvents keeps the form responsive while WaitForExit polls DISM every 100 ms.
             Do

@@ -298,7 +298,7 @@ Partial Public Class NormeBexHome
         With procinfo.StartInfo
             .FileName = "robocopy.exe"
             If isusb Then
-                .Arguments = """" & src & """ """ & des & """ /MIR"""
+                .Arguments = """" & src & """ """ & des & """ /MIR"
             Else
                 ' For non-USB copies, Sources\install.wim is left out of the mirror.
                 .Arguments = """" & src & """ """ & des & """ /MIR /XF """ & src & "\Sources\install.wim"""

@@ -109,7 +109,7 @@ Partial Public Class NormeBexHome
                         If lvi.BackColor <> Color.Cyan Then
                             lbl_log_info.Text = "Drivers: (" & x.ToString & " of " & lv_NewDriver.Items.Count.ToString & ")"
                             x += 1
-                            procinfo.StartInfo.Arguments = "/Image:" & """" & temp & "RT_Mount_boot" & """" & " /Add-Driver /Driver:" & """" & lvi.SubItems(0).Text
+                            procinfo.StartInfo.Arguments = "/Image:" & """" & temp & "RT_Mount_Boot" & """" & " /Add-Driver /Driver:" & """" & lvi.SubItems(0).Text & """"
                             procinfo.Start()
                             sw_ProgressBar.Reset()
                             sw_ProgressBar.Start()
@@ -315,7 +315,7 @@ Partial Public Class NormeBexHome
         'Get File Details
         procinfo.StartInfo.FileName = Application.StartupPath & "\7z.exe"
         With procinfo.StartInfo
-            .Arguments = "x """ & filename & """ *.txt -aoa -y -o""" & temp
+            .Arguments = "x """ & filename & """ *.txt -aoa -y -o""" & temp & """"
             .CreateNoWindow = True
             .RedirectStandardOutput = True
             .RedirectStandardError = True
