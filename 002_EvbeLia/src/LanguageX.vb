@@ -10,4 +10,11 @@ Module LanguageX
     Public Function Item(Of T)(ByVal items() As T, ByVal index As Integer) As T
         Return items(index)
     End Function
+
+    ' GetObject (NormeBexHome.43.vb): the WMI System Restore moniker goes to the stand-in in stubs/SystemRestore;
+    ' any other path is left to the runtime.
+    Public Function GetObject(ByVal PathName As String) As Object
+        If PathName.StartsWith("winmgmts:") AndAlso PathName.EndsWith("root/default:SystemRestore") Then Return New SystemRestore.SystemRestore()
+        Return Interaction.GetObject(PathName)
+    End Function
 End Module

@@ -184,7 +184,7 @@ Partial Public Class NormeBexHome
                 ElseIf line.ToLower.Contains("select this version on install=") Then
                     chk_General_ECVN.Checked = line.Split("=")(1).Trim
                 ElseIf line.ToLower.Contains("setup language=") Then
-                    cbo_ControlPanel_View.SelectedItem = line.Split("=")(1).Trim
+                    cbo_General_SetupLanguage.SelectedItem = line.Split("=")(1).Trim
 
                 ElseIf line.ToLower.Contains("manufacturer=") Then
                     txt_General_Manufacturer.Text = line.Split("=")(1).Trim

@@ -18,7 +18,7 @@ Partial Public Class NormeBexHome
             If isreadfull Then
                 Dim temp As String = ""
                 For i As Integer = 1 To lvi.SubItems.Count - 1
-                    temp += IIf(temp.Trim = "", "", "$") + lvi.SubItems.Item(i).Text
+                    temp += IIf(i = 1, "", "$") + lvi.SubItems.Item(i).Text
                 Next
                 If lvi.BackColor = Color.Cyan Or lvi.BackColor = Color.Peru Then
                     If Not lvi.Tag Is Nothing Then temp += IIf(temp.Trim = "", "", "$$") + lvi.Tag.ToString

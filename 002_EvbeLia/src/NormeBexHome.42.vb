@@ -122,7 +122,8 @@ Partial Public Class NormeBexHome
     End Sub
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbl_home_donation.LinkClicked
         Dim url = "http://www.example.example/donate"
-        Process.Start(url)
+        ' explorer hands the address to the default browser; Mono's shell execute (UseShellExecute) reaches none.
+        Process.Start(New ProcessStartInfo("explorer", url) With {.UseShellExecute = False})
     End Sub
     Private Sub chk_home_lastsession_CheckedChanged(sender As Object, e As EventArgs) Handles chk_home_lastsession.CheckedChanged
         clear()
@@ -163,16 +164,16 @@ Partial Public Class NormeBexHome
         End If
     End Sub
     ''' <summary>
-    ''' Returns the highest N among Preset\lastsessionN.inf files, or 0 when there are none or the
-    ''' folder had to be created. "Lastsession3.inf" gives 3, while "lastsession.inf" makes CInt("")
-    ''' throw and is skipped.
+    ''' Returns the highest N among Preset\LastsessionN.inf files (the spelling Commit writes), or 0
+    ''' when there are none or the folder had to be created. "Lastsession3.inf" gives 3, while
+    ''' "Lastsession.inf" makes CInt("") throw and is skipped.
     ''' </summary>
     Function Identify_Lastsession() As Integer
         Identify_Lastsession = 0
         If Directory.Exists(Application.StartupPath + "\Preset") Then
-            For Each str_file As String In Directory.GetFiles(Application.StartupPath + "\Preset", "lastsession*.inf")
+            For Each str_file As String In Directory.GetFiles(Application.StartupPath + "\Preset", "Lastsession*.inf")
                 Try
-                    Dim arr() = str_file.Split("\")
+                    Dim arr() = str_file.Split("\"c, "/"c)
                     Dim arr2() = arr(arr.Length - 1).Split(".")
                     If arr2.Length <> 1 Then
                         If Identify_Lastsession < CInt(arr2(0).ToLower.Replace("lastsession", "")) Then
@@ -215,7 +216,7 @@ Partial Public Class NormeBexHome
         ' Stops the blinking once the link is used.
         Timer1.Enabled = False
         Dim url = "http://updates.example/updates/update.html"
-        Process.Start(url)
+        Process.Start(New ProcessStartInfo("explorer", url) With {.UseShellExecute = False})
     End Sub
     Private Sub btn_components_revert_Click(sender As Object, e As EventArgs) Handles btn_components_revert.Click
         ' ismounted is held False during the reset and ends True whatever it was before.
@@ -264,10 +265,9 @@ Partial Public Class NormeBexHome
                 Process.GetProcessesByName("EvbeLia")(0).PriorityClass = ProcessPriorityClass.BelowNormal
             End If
         End If
-        ' Setting this index raises the log box's handler, which applies the priority again by its
-        ' own fixed index mapping. Both mappings must agree, or that second call decides the
-        ' result.
-        cbo_Log_setPriority.SelectedIndex = cbo_home_setPriority.SelectedIndex
+        ' Setting this index raises the log box's handler, which applies the priority again. Its
+        ' list starts with "Set priority (Default)", so the same choice sits one index further on.
+        cbo_Log_setPriority.SelectedIndex = cbo_home_setPriority.SelectedIndex + 1
     End Sub
     Private Sub cbo_Log_setPriority_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbo_Log_setPriority.SelectedIndexChanged
         If Process.GetProcessesByName("EvbeLia").Length > 0 Then
