@@ -145,6 +145,36 @@ Public Class FeaturesTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FeatureTicksComeFromTheImageAndAnUntickedOneIsDisabledAtCommit()
+        Image("Windows/servicing/")
+        File.WriteAllLines(root & "RT_Mount/Windows/servicing/Features.txt", {"InboxGames=Enabled", "Chess=Enabled=InboxGames", "TelnetClient=Disabled"})
+        ' The Dism stand-in under the spellings the program runs, as IsoTests puts the tools there.
+        Dim bin = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_EvbeLia", "src", "bin", "Debug", "net48"))
+        Dim tools = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Tools")
+        Directory.CreateDirectory(tools)
+        For Each tool In {"Dism.exe", "DISM.EXE"}
+            File.Copy(Path.Combine(bin, "7z.exe"), Path.Combine(tools, tool), True)
+        Next
+        Dim f = NewForm()
+        f.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
+        Try
+            [Call](f, "add_Features")
+            [Call](f, "getFeatures")
+            Assert.True(Node(Ctl(f, "tv_Features"), "InboxGames").Checked)
+            Assert.True(Node(Ctl(f, "tv_Features"), "Chess").Checked)
+            Assert.False(Node(Ctl(f, "tv_Features"), "TelnetClient").Checked)
+
+            ' Unticking Games unticks Chess too; Commit's feature step disables the child first, then Games.
+            Node(Ctl(f, "tv_Features"), "InboxGames").Checked = False
+            [Call](f, "DisableFeatures")
+            Assert.Equal({"InboxGames=Disabled", "Chess=Disabled=InboxGames", "TelnetClient=Disabled"}, File.ReadAllLines(root & "RT_Mount/Windows/servicing/Features.txt"))
+        Finally
+            f.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
     Private Shared Sub CreateSymlink(link As String, target As String)
         Process.Start(New ProcessStartInfo("ln", "-s """ & target & """ """ & link & """") With {.UseShellExecute = False}).WaitForExit()
     End Sub
