@@ -140,7 +140,7 @@ Public Class FeaturesTests
             Assert.NotNull(Registry.LocalMachine.OpenSubKey("NormeBex1\ControlSet001\services\Spooler"))
         Finally
             f.Dispose()
-            Registry.LocalMachine.DeleteSubKeyTree("NormeBex1\ControlSet001\services\Spooler", False)
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex1", False)
             Directory.Delete(root, True)
         End Try
     End Sub

@@ -16,10 +16,6 @@ Public Class TweaksTests
     Private Shared ReadOnly Hives() As String = {"NormeBex", "NormeBex1", "NormeBex01", "NormeBex02"}
     Private Shared ReadOnly Unattend As XNamespace = "urn:schemas-microsoft-com:unattend"
 
-    Shared Sub New()
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Path.GetTempPath(), "TweaksTests_" & Path.GetRandomFileName()))
-    End Sub
-
     Private Shared Function DefaultForm(name As String) As Object
         Dim forms = GetType(EvbeLia.NormeBexHome).Assembly.GetType("EvbeLia.My.MyProject").GetProperty("Forms", Flags).GetValue(Nothing)
         Return forms.GetType().GetProperty(name, Flags).GetValue(forms)

@@ -33,8 +33,21 @@ Partial Public Class NormeBexHome
     ''' </summary>
     Private Sub regUnMount()
         For i As Integer = 0 To hiveFiles.GetUpperBound(0)
+            flushKey(Microsoft.Win32.Registry.LocalMachine.OpenSubKey(hiveFiles(i, 0)))
             runWait("reg.exe", "Unload ""HKLM\" & hiveFiles(i, 0) & """")
+            ' An unloaded hive is gone; this also drops what the registry still holds of it in this process.
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(hiveFiles(i, 0), False)
         Next
+    End Sub
+
+    ' Writes the key and all below it to the store before reg.exe, another process, unloads the hive.
+    Private Sub flushKey(ByVal key As Microsoft.Win32.RegistryKey)
+        If key Is Nothing Then Exit Sub
+        For Each name As String In key.GetSubKeyNames
+            flushKey(key.OpenSubKey(name))
+        Next
+        key.Flush()
+        key.Close()
     End Sub
 
     ''' <summary>
