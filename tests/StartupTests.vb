@@ -3,11 +3,13 @@ Imports System.IO
 Imports Xunit
 
 Public Class StartupTests
-    ' The program's own start: splash, Form1_Load's checks and tool extraction, then the main window on its Home tab.
+    ' The program's own start, as the README gives it (Mono's runtime under the program's name): splash, Form1_Load's
+    ' checks and tool extraction, then the main window on its Home tab, the process at High priority; a second start
+    ' finds the first by the process name and shows "Another instance of this process is already running".
     <Fact>
     Public Sub StartsToMainWindowWithHomeTab()
         Dim dir = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "002_EvbeLia", "src", "bin", "Debug", "net48"))
-        Dim info As New ProcessStartInfo("mono", "EvbeLia.exe") With {.UseShellExecute = False, .WorkingDirectory = dir}
+        Dim info As New ProcessStartInfo(Path.Combine(dir, "EvbeLia"), "EvbeLia.exe") With {.UseShellExecute = False, .WorkingDirectory = dir}
         info.EnvironmentVariables("PATH") = Path.Combine(dir, "stubs") & ":" & Environment.GetEnvironmentVariable("PATH")
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim p = Process.Start(info)
@@ -17,6 +19,13 @@ Public Class StartupTests
             Assert.Equal(0, find.ExitCode)
             Assert.False(p.HasExited)
             Assert.True(File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Tools", "Dism.exe")))
+            p.Refresh()
+            Assert.Equal(ProcessPriorityClass.High, p.PriorityClass)
+            Dim second = Process.Start(info)
+            find = Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name ""^EvbeLia$""") With {.UseShellExecute = False})
+            find.WaitForExit()
+            If Not second.HasExited Then second.Kill()
+            Assert.Equal(0, find.ExitCode)
         Finally
             If Not p.HasExited Then p.Kill()
         End Try
