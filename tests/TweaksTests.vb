@@ -88,6 +88,30 @@ Public Class TweaksTests
         End Try
     End Sub
 
+    ' Tweaks > Services: the row's combo set to its first choice, delayed start, is written as Start=1 at Commit.
+    <Fact>
+    Public Sub DelayedStartChoiceGivesStartOne()
+        Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
+        Registry.LocalMachine.CreateSubKey("NormeBex1").Close()
+        Dim services As ListView = Ctl(f, "lv_Services")
+        services.Items.Clear()
+        Dim spooler = services.Items.Add("Spooler", "Print Spooler", 0)
+        spooler.SubItems.Add("Automatic").Tag = "Automatic"
+        Try
+            services.Handle.ToString()
+            Dim at = spooler.SubItems(1).Bounds
+            Run(f, "lv_Services_MouseUp", services, New MouseEventArgs(MouseButtons.Left, 1, at.X + 2, at.Y + 2, 0))
+            Ctl(f, "cbo_Service").SelectedIndex = 0
+            Run(f, "cbo_Service_Validated", Nothing, EventArgs.Empty)
+            Run(f, "Change_reg_services")
+            Assert.Equal(1, Value("NormeBex1\controlset001\services\Spooler", "Start"))
+            Assert.Equal(1, Value("NormeBex1\controlset002\services\Spooler", "Start"))
+        Finally
+            services.Items.Clear()
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex1", False)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExportWritesWhatWasTyped()
         Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")

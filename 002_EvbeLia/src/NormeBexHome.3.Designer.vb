@@ -302,7 +302,7 @@ Partial Class NormeBexHome
         Me.cbo_Service.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.cbo_Service.ForeColor = System.Drawing.SystemColors.WindowText
         Me.cbo_Service.FormattingEnabled = True
-        Me.cbo_Service.Items.AddRange(New Object() {"Automatic (Delayed Start)", "Automatic", "Manual", "Disable"})
+        Me.cbo_Service.Items.AddRange(New Object() {"Automatic(Delayed Start)", "Automatic", "Manual", "Disable"})
         Me.cbo_Service.Location = New System.Drawing.Point(293, 3)
         Me.cbo_Service.Name = "cbo_Service"
         Me.cbo_Service.Size = New System.Drawing.Size(121, 21)
