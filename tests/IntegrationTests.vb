@@ -210,9 +210,10 @@ Public Class IntegrationTests
                 Assert.Contains(installed, install)
             Next
             Dim boot = image2("dir", "boot.wim", "")
-            For Each installed In {"/Windows/inf/oem1.inf", "/sources/lang.ini", "/sources/de-DE/sources/de-DE/setup.exe.mui"}
+            For Each installed In {"/Windows/inf/oem1.inf", "/sources/lang.ini", "/sources/de-DE/setup.exe.mui"}
                 Assert.Contains(installed, boot)
             Next
+            Assert.DoesNotContain("/sources/de-DE/sources", boot)
             Assert.Equal({"[Available UI Languages]", "en-US = 3", "de-DE = 2", "", "[Fallback Languages]", "en-US = en-US"}, File.ReadAllLines(folder & "/sources/lang.ini"))
             Assert.True(File.Exists(folder & "/sources/de-DE/setup.exe.mui"))
             Assert.True(File.Exists(folder & "/sources/license/de-DE/_Default/EULA.rtf"))

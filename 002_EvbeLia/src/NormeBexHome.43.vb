@@ -49,7 +49,7 @@ Partial Public Class NormeBexHome
 
                 ' The boot image gets the same language folder under its mounted sources folder.
                 ' The license copy uses the lower-case tag as its subfolder.
-                Robocopy(temp & "ExtractedDir\setup", temp & "RT_Mount_Boot\sources\" & lvi.Tag.ToString.Trim, True)
+                Robocopy(temp & "ExtractedDir\setup\sources\" & lvi.Tag.ToString.Trim, temp & "RT_Mount_Boot\sources\" & lvi.Tag.ToString.Trim, True)
                 Robocopy(temp & "ExtractedDir\sources\license\" & lvi.Tag.ToString.Trim.ToLower, temp & "RT_Mount_Boot\sources\" & lvi.Tag.ToString.Trim & "\" & lvi.Tag.ToString.ToLower, True)
                 Try
                     Directory.Delete(temp & "ExtractedDir", True)
