@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports Xunit
 
 ' Loading an image and saving it back (J1, J21 step 12): NormeBexHome's own members on TestImage's setup folder.
@@ -53,6 +54,40 @@ Public Class ImageTests
             Assert.DoesNotContain("/Windows/notepad.exe", image2)
             Assert.Contains("/Windows/notepad.exe", WimDir(folder & "/sources/install.wim", 1))
         Finally
+            Directory.Delete(folder, True)
+            If Directory.Exists(f.temp) Then Directory.Delete(f.temp, True)
+        End Try
+    End Sub
+
+    ' Closing the window (Yes to "Are you sure...") with both images still mounted: Cleaning unmounts them without
+    ' commit through the Tools folder's Dism.exe (the tools stand-in under that name) before their folders go.
+    <Fact>
+    Public Sub ClosingWithAnImageLoadedUnmountsIt()
+        Dim folder = TestImage.MakeSetupFolder()
+        Dim f As New EvbeLia.NormeBexHome()
+        f.temp = folder & "_temp/"
+        f.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
+        Dim bin = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../002_EvbeLia/src/bin/Debug/net48/"))
+        Environment.SetEnvironmentVariable("PATH", bin & "stubs:" & Environment.GetEnvironmentVariable("PATH"))
+        Dim tools = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Tools")
+        Directory.CreateDirectory(tools)
+        File.Copy(bin & "7z.exe", Path.Combine(tools, "Dism.exe"), True)
+        Dim yes As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler yes.Tick, Sub()
+                                 For Each box In Application.OpenForms.Cast(Of Form).Where(Function(d) d.GetType.Name = "MessageBoxForm").ToArray
+                                     CType(box.GetType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box), Button())(0).PerformClick()
+                                 Next
+                             End Sub
+        Try
+            For Each mount In {"RT_Mount=install.wim", "RT_Mount_Boot=boot.wim"}
+                Directory.CreateDirectory(f.temp & mount.Split("="c)(0))
+                [Call](f, "mountImage", f.temp & mount.Split("="c)(0), folder & "\sources\" & mount.Split("="c)(1), 2)
+            Next
+            [Call](f, "NormeBexHome_FormClosing", f, New FormClosingEventArgs(CloseReason.UserClosing, False))
+            Assert.Empty(Directory.GetFileSystemEntries(f.temp))
+        Finally
+            yes.Dispose()
+            f.Dispose()
             Directory.Delete(folder, True)
             If Directory.Exists(f.temp) Then Directory.Delete(f.temp, True)
         End Try

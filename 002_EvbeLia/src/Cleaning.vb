@@ -18,7 +18,16 @@ Public Class Cleaning
             lbl_Cleaning.Text = items(i)
             pb_Cleaning.Value = i
             Application.DoEvents()
-            ' The two mount folders go only when empty, so a still-mounted image is never deleted.
+            ' An image still mounted in one of the two mount folders is unmounted without commit
+            ' first; a mount folder goes only when empty, so a still-mounted image is never deleted.
+            If i < 2 AndAlso Directory.Exists(items(i)) AndAlso Directory.GetFileSystemEntries(items(i)).Length > 0 Then
+                Dim dism As New Process
+                dism.StartInfo = New ProcessStartInfo(appData & "\Tools\Dism.exe", "/Unmount-Wim /MountDir:""" & items(i) & """ /Discard") With {.CreateNoWindow = True, .UseShellExecute = False}
+                dism.Start()
+                While Not dism.WaitForExit(100)
+                    Application.DoEvents()
+                End While
+            End If
             If Not (i < 2 AndAlso Directory.Exists(items(i)) AndAlso Directory.GetFileSystemEntries(items(i)).Length > 0) Then
                 Remove(items(i))
             End If
