@@ -112,6 +112,44 @@ Public Class TweaksTests
         End Try
     End Sub
 
+    ' Un-Attended > OEM logo: the dialog gives a "/" path; Commit names the logo by its file name and copies it there.
+    <Fact>
+    Public Sub PickedLogoIsNamedAndCopiedUnderOobe()
+        Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
+        f.OSFolder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "TweaksTests_" & Path.GetRandomFileName())).FullName
+        f.temp = f.OSFolder & "/"
+        Directory.CreateDirectory(f.temp & "RT_Mount/Windows/System32/oobe")
+        Dim logo = f.OSFolder & "/oem.bmp"
+        Using bmp As New Drawing.Bitmap(4, 4)
+            bmp.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Registry.LocalMachine.CreateSubKey("NormeBex").Close()
+        Dim dialog As OpenFileDialog = Ctl(f, "OpenFileDialog1")
+        dialog.InitialDirectory = f.OSFolder
+        Dim field = Function(t As Type, name As String) t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+        Dim answer As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler answer.Tick, Sub()
+                                    If Not CType(field(GetType(CommonDialog), "form"), Form).Visible Then Return
+                                    answer.Stop()
+                                    field(GetType(FileDialog), "fileNameComboBox").Text = logo
+                                    field(GetType(FileDialog), "openSaveButton").PerformClick()
+                                End Sub
+        Try
+            Run(f, "btn_General_Browse_Click", Nothing, EventArgs.Empty)
+            Ctl(f, "chk_UnAttended").Checked = True
+            Run(f, "Add_reg_UnAttented")
+            Run(f, "MakeXML")
+            Assert.Equal("C:\Windows\System32\oobe\oem.bmp", Value("NormeBex\Microsoft\Windows\CurrentVersion\OEMInformation", "Logo"))
+            Assert.True(File.Exists(f.temp & "RT_Mount/Windows/System32/oobe/oem.bmp"))
+            Assert.Equal("C:\Windows\System32\oobe\oem.bmp", XDocument.Load(f.OSFolder & "/autounattend.xml").Descendants(Unattend + "Logo").Single().Value)
+        Finally
+            answer.Dispose()
+            Ctl(f, "pic_general_Logo").Tag = Nothing
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex", False)
+            Directory.Delete(f.OSFolder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExportWritesWhatWasTyped()
         Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")

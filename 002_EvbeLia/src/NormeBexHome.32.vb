@@ -161,11 +161,11 @@ Partial Public Class NormeBexHome
         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex\Microsoft\Windows\CurrentVersion\OEMInformation")
 
         If Not pic_general_Logo.Tag Is Nothing Then
-            ' Tag holds the logo's full path, and only the file name after the last "\" is kept.
+            ' Tag holds the logo's full path, and only the file name after the last "\" or "/" is kept.
             ' For example, "D:\art\logo.bmp" gives "logo.bmp", so Logo is set to
             ' "C:\Windows\System32\oobe\logo.bmp" and the file is copied to that folder in the
             ' image.
-            strLogo = pic_general_Logo.Tag.ToString().Split(New Char() {"\"c})
+            strLogo = pic_general_Logo.Tag.ToString().Split(New Char() {"\"c, "/"c})
             registrykey1.SetValue("Logo", "C:\Windows\System32\oobe\" + strLogo(strLogo.Length - 1), RegistryValueKind.String)
             System.IO.File.Copy(pic_general_Logo.Tag, temp + "RT_Mount\Windows\System32\oobe\" + strLogo(strLogo.Length - 1), True)
         End If

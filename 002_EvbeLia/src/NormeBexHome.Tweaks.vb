@@ -345,7 +345,7 @@ Partial Public Class NormeBexHome
             ' The logo goes where Add_reg_UnAttented copies it.
             If Not pic_general_Logo.Tag Is Nothing Or (txt_General_Manufacturer.Text & txt_General_Model.Text & txt_General_SupportsHour.Text & txt_General_SupportsPhone.Text & txt_General_SupportURL.Text).Trim <> "" Then
                 xw.WriteStartElement("OEMInformation")
-                If Not pic_general_Logo.Tag Is Nothing Then xw.WriteElementString("Logo", "C:\Windows\System32\oobe\" & Mid(pic_general_Logo.Tag.ToString, InStrRev(pic_general_Logo.Tag.ToString, "\") + 1))
+                If Not pic_general_Logo.Tag Is Nothing Then xw.WriteElementString("Logo", "C:\Windows\System32\oobe\" & Mid(pic_general_Logo.Tag.ToString, pic_general_Logo.Tag.ToString.LastIndexOfAny({"\"c, "/"c}) + 2))
                 field("Manufacturer", txt_General_Manufacturer.Text)
                 field("Model", txt_General_Model.Text)
                 field("SupportHours", txt_General_SupportsHour.Text)
