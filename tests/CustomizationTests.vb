@@ -103,7 +103,17 @@ Public Class CustomizationTests
             Pick(f, "btn_Customicon_Click", src & "imageres.dll")
             Pick(f, "btn_more_explorer_Click", src & "explorerframe.dll")
             Ctl(f, "FolderBrowserDialog1").SelectedPath = src & "Weather.gadget"
+            Using icon As New Drawing.Bitmap(8, 8)
+                Drawing.Graphics.FromImage(icon).Clear(Drawing.Color.Red)
+                icon.Save(src & "Weather.gadget/icon.png", Drawing.Imaging.ImageFormat.Png)
+            End Using
             Pick(f, "btn_Gadgets_Add_Click", Nothing)
+            ' The gadget's icon.png is its preview, on adding it and on pointing at its row.
+            Dim preview As PictureBox = Ctl(f, "picb_Gadgets_Preview")
+            Assert.Equal(Drawing.Color.Red.ToArgb, CType(preview.Image, Drawing.Bitmap).GetPixel(50, 45).ToArgb)
+            preview.Image = Nothing
+            [Call](f, "lv_Gadgets_ItemMouseHover", Nothing, New ListViewItemMouseHoverEventArgs(Ctl(f, "lv_Gadgets").Items(0)))
+            Assert.Equal(Drawing.Color.Red.ToArgb, CType(preview.Image, Drawing.Bitmap).GetPixel(50, 45).ToArgb)
             SetDefault(f, "lv_Gadgets", src & "Weather.gadget", "tsmi_Default_1_Click")
             SetDefault(f, "lv_ScreenSaver", src & "Bubbles.scr", "btn_ScreenSaver_SAD_Click")
             SetDefault(f, "lv_themes", src & "Sky.theme", "btn_Themes_sd_Click")

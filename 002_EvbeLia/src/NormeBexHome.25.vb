@@ -131,16 +131,16 @@ Partial Public Class NormeBexHome
                     ' SubItems(1) for the selected row.
                     lvt.SubItems.Add("")
                     If File.Exists(FolderBrowserDialog1.SelectedPath + "\icon.png") Then
-                        picb_Gadgets_Preview.Image = Image.FromFile(FolderBrowserDialog1.SelectedPath + "\icon.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                        picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(FolderBrowserDialog1.SelectedPath + "\icon.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                         lbl_Gadgets_Preview.Text = rm.GetString("Preview")
                     ElseIf File.Exists(FolderBrowserDialog1.SelectedPath + "\drag.png") Then
-                        picb_Gadgets_Preview.Image = Image.FromFile(FolderBrowserDialog1.SelectedPath + "\drag.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                        picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(FolderBrowserDialog1.SelectedPath + "\drag.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                         lbl_Gadgets_Preview.Text = rm.GetString("Preview")
                     ElseIf File.Exists(FolderBrowserDialog1.SelectedPath + "\logo.png") Then
-                        picb_Gadgets_Preview.Image = Image.FromFile(FolderBrowserDialog1.SelectedPath + "\logo.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                        picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(FolderBrowserDialog1.SelectedPath + "\logo.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                         lbl_Gadgets_Preview.Text = rm.GetString("Preview")
                     ElseIf File.Exists(FolderBrowserDialog1.SelectedPath + "\bg.png") Then
-                        picb_Gadgets_Preview.Image = Image.FromFile(FolderBrowserDialog1.SelectedPath + "\bg.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                        picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(FolderBrowserDialog1.SelectedPath + "\bg.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                         lbl_Gadgets_Preview.Text = rm.GetString("Preview")
                     Else
                         lbl_Gadgets_Preview.Text = rm.GetString("Preview Not Available")
@@ -166,16 +166,16 @@ Partial Public Class NormeBexHome
             ' is stripped to get the folder path. The preview tries icon, drag, logo and bg in
             ' that order, then falls back to the bundled placeholder.
             If File.Exists(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim + "\icon.png") Then
-                picb_Gadgets_Preview.Image = Image.FromFile(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\icon.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\icon.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                 lbl_Gadgets_Preview.Text = rm.GetString("Preview")
             ElseIf File.Exists(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\drag.png") Then
-                picb_Gadgets_Preview.Image = Image.FromFile(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\drag.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\drag.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                 lbl_Gadgets_Preview.Text = rm.GetString("Preview")
             ElseIf File.Exists(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim + "\logo.png") Then
-                picb_Gadgets_Preview.Image = Image.FromFile(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\logo.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\logo.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                 lbl_Gadgets_Preview.Text = rm.GetString("Preview")
             ElseIf File.Exists(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim + "\bg.png") Then
-                picb_Gadgets_Preview.Image = Image.FromFile(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\bg.png").GetThumbnailImage(102, 90, Nothing, Nothing)
+                picb_Gadgets_Preview.Image = Image.FromFile(Path.GetFullPath(e.Item.SubItems(0).Text.Replace("(Already installed)", "").Trim & "\bg.png")).GetThumbnailImage(102, 90, Nothing, Nothing)
                 lbl_Gadgets_Preview.Text = rm.GetString("Preview")
             Else
                 lbl_Gadgets_Preview.Text = rm.GetString("Preview Not Available")
