@@ -88,6 +88,68 @@ Public Class TweaksTests
         End Try
     End Sub
 
+    ' Tweaks > Services: the row's combo set to its first choice, delayed start, is written as Start=1 at Commit.
+    <Fact>
+    Public Sub DelayedStartChoiceGivesStartOne()
+        Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
+        Registry.LocalMachine.CreateSubKey("NormeBex1").Close()
+        Dim services As ListView = Ctl(f, "lv_Services")
+        services.Items.Clear()
+        Dim spooler = services.Items.Add("Spooler", "Print Spooler", 0)
+        spooler.SubItems.Add("Automatic").Tag = "Automatic"
+        Try
+            services.Handle.ToString()
+            Dim at = spooler.SubItems(1).Bounds
+            Run(f, "lv_Services_MouseUp", services, New MouseEventArgs(MouseButtons.Left, 1, at.X + 2, at.Y + 2, 0))
+            Ctl(f, "cbo_Service").SelectedIndex = 0
+            Run(f, "cbo_Service_Validated", Nothing, EventArgs.Empty)
+            Run(f, "Change_reg_services")
+            Assert.Equal(1, Value("NormeBex1\controlset001\services\Spooler", "Start"))
+            Assert.Equal(1, Value("NormeBex1\controlset002\services\Spooler", "Start"))
+        Finally
+            services.Items.Clear()
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex1", False)
+        End Try
+    End Sub
+
+    ' Un-Attended > OEM logo: the dialog gives a "/" path; Commit names the logo by its file name and copies it there.
+    <Fact>
+    Public Sub PickedLogoIsNamedAndCopiedUnderOobe()
+        Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
+        f.OSFolder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "TweaksTests_" & Path.GetRandomFileName())).FullName
+        f.temp = f.OSFolder & "/"
+        Directory.CreateDirectory(f.temp & "RT_Mount/Windows/System32/oobe")
+        Dim logo = f.OSFolder & "/oem.bmp"
+        Using bmp As New Drawing.Bitmap(4, 4)
+            bmp.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Registry.LocalMachine.CreateSubKey("NormeBex").Close()
+        Dim dialog As OpenFileDialog = Ctl(f, "OpenFileDialog1")
+        dialog.InitialDirectory = f.OSFolder
+        Dim field = Function(t As Type, name As String) t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+        Dim answer As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler answer.Tick, Sub()
+                                    If Not CType(field(GetType(CommonDialog), "form"), Form).Visible Then Return
+                                    answer.Stop()
+                                    field(GetType(FileDialog), "fileNameComboBox").Text = logo
+                                    field(GetType(FileDialog), "openSaveButton").PerformClick()
+                                End Sub
+        Try
+            Run(f, "btn_General_Browse_Click", Nothing, EventArgs.Empty)
+            Ctl(f, "chk_UnAttended").Checked = True
+            Run(f, "Add_reg_UnAttented")
+            Run(f, "MakeXML")
+            Assert.Equal("C:\Windows\System32\oobe\oem.bmp", Value("NormeBex\Microsoft\Windows\CurrentVersion\OEMInformation", "Logo"))
+            Assert.True(File.Exists(f.temp & "RT_Mount/Windows/System32/oobe/oem.bmp"))
+            Assert.Equal("C:\Windows\System32\oobe\oem.bmp", XDocument.Load(f.OSFolder & "/autounattend.xml").Descendants(Unattend + "Logo").Single().Value)
+        Finally
+            answer.Dispose()
+            Ctl(f, "pic_general_Logo").Tag = Nothing
+            Registry.LocalMachine.DeleteSubKeyTree("NormeBex", False)
+            Directory.Delete(f.OSFolder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExportWritesWhatWasTyped()
         Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
