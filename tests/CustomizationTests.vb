@@ -145,11 +145,11 @@ Public Class CustomizationTests
             Assert.Contains("SCRNSAVE.EXE=%SystemRoot%\system32\Bubbles.scr", theme)
             Assert.Contains("Path=%ResourceDir%\Themes\Sky\Sky.msstyles", theme)
             Assert.Contains("PrivateSetting_GadgetName=%PROGRAMFILES%\windows sidebar\gadgets\Weather.gadget", File.ReadAllLines(image & "/Program Files/Windows Sidebar/settings.ini"))
-            Dim software = File.ReadAllLines(image & "/Windows/System32/config/SOFTWARE")
-            Assert.Contains("""InstallTheme""=String:C:\Windows\resources\Themes\Sky.theme", software)
-            Assert.Contains("""DllName""=ExpandString:%ResourceDir%\Themes\Sky\Sky.msstyles", software)
-            Assert.Contains("""OEMBackground""=DWord:1", software)
-            Assert.Contains("""Wallpaper""=String:%windir%\web\wallpaper\windows\img1.jpg", File.ReadAllLines(image & "/Users/Default/NTUSER.DAT"))
+            Dim software = ReadHive(image & "/Windows/System32/config/SOFTWARE")
+            Assert.Contains("Microsoft\Windows\CurrentVersion\Themes\InstallTheme=string:C:\Windows\resources\Themes\Sky.theme", software)
+            Assert.Contains("Microsoft\Windows\CurrentVersion\ThemeManager\DllName=expand:%ResourceDir%\Themes\Sky\Sky.msstyles", software, StringComparer.OrdinalIgnoreCase)
+            Assert.Contains("Microsoft\Windows\CurrentVersion\Authentication\LogonUI\Background\OEMBackground=int32:1", software, StringComparer.OrdinalIgnoreCase)
+            Assert.Contains("Control Panel\Desktop\Wallpaper=string:%windir%\web\wallpaper\windows\img1.jpg", ReadHive(image & "/Users/Default/NTUSER.DAT"))
 
             ' The gadgets folder opened in Explorer, directly and through cmd.
             Answer(f, Sub() [Call](f, "btn_Gadgets_Remove_Click"))

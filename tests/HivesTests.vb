@@ -5,7 +5,8 @@ Imports Xunit
 
 Public Class HivesTests
     ' Through the program's own code: load the image's hives, read the services list, change a service's start
-    ' type and the Menu Show Delay tweak, write them as Commit does, unload, and find both in the hive files.
+    ' type, the Menu Show Delay tweak, the desktop's context menus and the OEM manufacturer, write them as Commit
+    ' does, unload, and find them in the hive files, the rest of each hive kept.
     <Fact>
     Public Sub ServiceAndTweakReachTheImageHives()
         Dim image = Path.Combine(Path.GetTempPath(), "hives_" & Guid.NewGuid().ToString("N"))
@@ -18,7 +19,8 @@ Public Class HivesTests
         form.ht_RegServices = New Hashtable
         Dim run = Sub(name As String) GetType(EvbeLia.NormeBexHome).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
         Dim list = Function(name As String) CType(GetType(EvbeLia.NormeBexHome).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), ListView)
-        For Each name In {"lv_Services", "lv_Desktop", "lv_Desktop_Taskbar"}
+        For Each name In {"lv_Services", "lv_Desktop", "lv_Desktop_Taskbar", "txt_custombat_browse", "pic_general_Logo", "txt_General_Manufacturer",
+                          "txt_General_SupportURL", "txt_General_Model", "txt_General_SupportsPhone", "txt_General_SupportsHour"}
             Dim control = GetType(EvbeLia.NormeBexHome).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
             control.SetValue(form, Activator.CreateInstance(control.PropertyType))
         Next
@@ -35,18 +37,26 @@ Public Class HivesTests
             services.Items("BITS").SubItems(1).Text = "Disable"
             Dim delay = list("lv_Desktop").Items.Add("Menu Show Delay")
             delay.SubItems.Add("100").Tag = "400"
+            list("lv_Desktop").Items.Add("Remove Default Context Menus").SubItems.Add("Remove").Tag = "Keep"
+            GetType(EvbeLia.NormeBexHome).GetProperty("txt_General_Manufacturer", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form).Text = "Contoso Ünïcode ✓"
             run("Change_reg_services")
             run("Add_Reg_Desktop")
+            run("Add_reg_UnAttented")
         Finally
             run("regUnMount")
         End Try
-        Dim system = File.ReadAllLines(Path.Combine(image, "Windows", "System32", "config", "SYSTEM"))
-        Assert.Contains("""Start""=DWord:4", system.SkipWhile(Function(l) l <> "[ControlSet001\services\BITS]").Skip(1).TakeWhile(Function(l) Not l.StartsWith("[")))
-        Assert.Contains("""Start""=DWord:2", system.SkipWhile(Function(l) l <> "[ControlSet001\services\Dhcp]").Skip(1).TakeWhile(Function(l) Not l.StartsWith("[")))
+        Dim system = ReadHive(Path.Combine(image, "Windows", "System32", "config", "SYSTEM"))
+        Assert.Contains("ControlSet001\services\BITS\Start=int32:4", system)
+        Assert.Contains("ControlSet001\services\BITS\ImagePath=expand:%SystemRoot%\System32\svchost.exe -k netsvcs", system)
+        Assert.Contains("ControlSet001\services\Dhcp\Start=int32:2", system)
         For Each user In {"Default", "Administrator"}
-            Assert.Contains("""MenuShowDelay""=String:100", File.ReadAllLines(Path.Combine(image, "Users", user, "NTUSER.DAT")))
+            Assert.Contains("Control Panel\Desktop\MenuShowDelay=string:100", ReadHive(Path.Combine(image, "Users", user, "NTUSER.DAT")))
         Next
-        Assert.Contains("[Microsoft\Windows\CurrentVersion\Themes]", File.ReadAllLines(Path.Combine(image, "Windows", "System32", "config", "SOFTWARE")))
+        Dim software = ReadHive(Path.Combine(image, "Windows", "System32", "config", "SOFTWARE"))
+        Assert.Contains("Microsoft\Windows\CurrentVersion\OEMInformation\Manufacturer=string:Contoso Ünïcode ✓", software, StringComparer.OrdinalIgnoreCase)
+        Assert.DoesNotContain("Classes\DesktopBackground\Shell\Display", software)
+        Assert.Contains("Classes\DesktopBackground\Shell", software)
+        Assert.Contains("Microsoft\Windows\CurrentVersion\Themes\CurrentTheme=string:C:\Windows\resources\Themes\aero.theme", software)
         Assert.False(Microsoft.Win32.Registry.LocalMachine.GetSubKeyNames().Contains("normebex1"), "the hives stay loaded")
         Directory.Delete(image, True)
     End Sub

@@ -218,10 +218,11 @@ Public Class IntegrationTests
             Assert.True(File.Exists(folder & "/sources/license/de-DE/_Default/EULA.rtf"))
             ' The new driver took the freed oem1.inf; the post-install wizard has its list of installers and its RunOnceEx
             ' entry in the image's SOFTWARE hive.
-            Dim files = image2("extract", "install.wim", "/Windows/inf/oem1.inf /Windows/Setup/scripts/NormeBexPI.log /Windows/System32/config/SOFTWARE --to-stdout")
+            Dim files = image2("extract", "install.wim", "/Windows/inf/oem1.inf /Windows/Setup/scripts/NormeBexPI.log --to-stdout")
             Assert.Contains("Class=Display", files)
             Assert.Contains("Contoso Tools=C:\Windows\setup\scripts\setup.exe$/S", files)
-            Assert.Contains("""RunMyApp""=String:C:\Windows\Setup\scripts\NormeBexPIlaunch.exe", files)
+            image2("extract", "install.wim", "/Windows/System32/config/SOFTWARE --dest-dir=""" & work & """")
+            Assert.Contains("Microsoft\Windows\CurrentVersion\RunOnceEx\0001\RunMyApp=string:C:\Windows\Setup\scripts\NormeBexPIlaunch.exe", ReadHive(work & "SOFTWARE"), StringComparer.OrdinalIgnoreCase)
             Assert.Empty(messages)
         Finally
             Done(f)

@@ -23,7 +23,7 @@ Public Module TestImage
 
         ' install.wim: the same small Windows tree in both images
         For Each f In {"Windows/System32/config/SOFTWARE", "Windows/System32/config/SYSTEM", "Windows/System32/config/DEFAULT"}
-            Write(stage, f, "")
+            WriteHive(Path.Combine(stage, f))
         Next
         For Each f In {"Windows/explorer.exe", "Windows/notepad.exe", "Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Windows/Winsxs/Manifests/x86_microsoft-windows-calc.manifest", "Users/Public/Documents/readme.txt", "Program Files/Windows Sidebar/Gadgets/Clock.Gadget/gadget.xml"}
             Placeholder(stage, f)
@@ -40,7 +40,7 @@ Public Module TestImage
         Directory.Delete(stage, True)
 
         ' boot.wim: Windows PE and Windows Setup
-        Placeholder(stage, "Windows/System32/config/SYSTEM")
+        WriteHive(Path.Combine(stage, "Windows/System32/config/SYSTEM"))
         AddImage(stage, Path.Combine(folder, "sources/boot.wim"), 1, "Microsoft Windows PE (x86)", "WindowsPE")
         Placeholder(stage, "sources/setup.exe")
         File.Copy(Path.Combine(folder, "sources/lang.ini"), Path.Combine(stage, "sources/lang.ini"))
