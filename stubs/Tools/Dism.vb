@@ -1,10 +1,12 @@
 ' Stand-in for Windows' Dism.exe (in the embedded tools archive), for the command lines EvbeLia runs,
 ' printed in DISM's own layout (CR LF lines) where the code reads it.
-' /Mount-Wim /WimFile: /Index: /MountDir: [/ReadOnly] extracts the image with wimlib-imagex apply and
-' writes the mount record "<mount folder>.wimmount" (line 1 the .wim, line 2 the 1-based index,
-' line 3 rw or ro), shared with the wimgapi stand-in. /Unmount-Wim /MountDir: /Commit writes the folder
-' back into that image (wimlib-imagex update), /Discard does not; both remove the record and empty the
-' folder. /Cleanup-Wim drops records in the temp folder whose mount folder is gone.
+' /Mount-Wim /WimFile: /Index: /MountDir: [/ReadOnly] extracts the image with wimlib-imagex apply into the
+' backing folder "<mount folder>.wimmount.d", which the WIM filter driver's stand-in (/drivers/wimmount,
+' stubs/wimmount) shows at the mount folder, and writes the mount record "<mount folder>.wimmount" (line 1
+' the .wim, line 2 the 1-based index, line 3 rw or ro), shared with the wimgapi stand-in. /Unmount-Wim
+' /MountDir: stops the driver (fusermount3 -u); /Commit then writes the backing folder back into that image
+' (wimlib-imagex update), /Discard does not; both remove the backing folder and the record. /Cleanup-Wim
+' drops records (and backing folders) in the temp folder whose mount folder is gone.
 ' /Image:<folder> commands keep their records inside the image folder:
 '   Windows\servicing\Packages\<package identity>.mum  an installed package (its update.mum)
 '   Windows\inf\oemN.inf                               an added driver (next free N from 1)
@@ -71,27 +73,25 @@ Module DismTool
         Dim dir = o("mountdir").TrimEnd("/"c)
         Console.WriteLine("Mounting image")
         Directory.CreateDirectory(dir)
-        Wimlib("apply", o("wimfile"), o("index"), dir)
+        Wimlib("apply", o("wimfile"), o("index"), dir & ".wimmount.d")
+        If Run("/drivers/wimmount", {dir & ".wimmount.d", dir}, True) <> 0 Then Throw New IOException("The image could not be mounted at " & dir & ".")
         File.WriteAllLines(dir & ".wimmount", {Path.GetFullPath(o("wimfile")), o("index"), If(o.ContainsKey("readonly"), "ro", "rw")})
         Console.WriteLine(Bar)
     End Sub
 
     Sub UnmountWim()
         Dim dir = o("mountdir").TrimEnd("/"c)
+        Run("fusermount3", {"-u", "-q", dir}, True)
+        If Directory.GetFileSystemEntries(dir).Length > 0 Then Throw New IOException("The image mounted at " & dir & " is in use.")
         Dim rec = File.ReadAllLines(dir & ".wimmount")
         If o.ContainsKey("commit") And rec(2) = "rw" Then
             Console.WriteLine("Saving image")
             Wimlib("update", rec(0), rec(1), "--command=delete --force --recursive /")
-            Wimlib("update", rec(0), rec(1), "--command=add """ & Path.GetFullPath(dir) & """ /")
+            Wimlib("update", rec(0), rec(1), "--command=add """ & Path.GetFullPath(dir & ".wimmount.d") & """ /")
             Console.WriteLine(Bar)
         End If
         Console.WriteLine("Unmounting image")
-        For Each d In Directory.GetDirectories(dir)
-            Directory.Delete(d, True)
-        Next
-        For Each f In Directory.GetFiles(dir)
-            File.Delete(f)
-        Next
+        Directory.Delete(dir & ".wimmount.d", True)
         File.Delete(dir & ".wimmount")
         Console.WriteLine(Bar)
     End Sub
@@ -99,7 +99,10 @@ Module DismTool
     Sub CleanupWim()
         Console.WriteLine("Scanning drive for stale files")
         For Each r In Directory.GetFiles(Path.GetTempPath, "*.wimmount")
-            If Not Directory.Exists(r.Substring(0, r.Length - 9)) Then File.Delete(r)
+            If Not Directory.Exists(r.Substring(0, r.Length - 9)) Then
+                File.Delete(r)
+                If Directory.Exists(r & ".d") Then Directory.Delete(r & ".d", True)
+            End If
         Next
         Console.WriteLine("Scanning drive for stale files completed.")
     End Sub

@@ -1,16 +1,21 @@
 /* Stand-in for Windows' wimgapi.dll (NormeBex\wimgapi.dll): the WIM entry points the program calls,
-   done by libwim. A "mounted" image is extracted into the mount folder M; the sibling file M.wimmount
-   records it (line 1 the .wim path, line 2 the 1-based image index, line 3 rw or ro). Unmounting with
-   commit writes the folder back into that image of the .wim; either way M is emptied and the record
-   removed. Also LocalFree (kernel32), which frees the buffer WIMGetImageInformation returns. */
+   done by libwim. A mounted image is extracted into the backing folder M.wimmount.d beside the mount
+   folder M, which the WIM filter driver's stand-in (/drivers/wimmount, stubs/wimmount) then shows at M
+   with names matched in any case; the sibling file M.wimmount records the mount (line 1 the .wim path,
+   line 2 the 1-based image index, line 3 rw or ro). Unmounting stops the driver (fusermount3 -u); with
+   commit it writes the backing folder back into that image of the .wim; either way the backing folder
+   and the record are removed. Also LocalFree (kernel32), which frees the buffer WIMGetImageInformation
+   returns. */
 #define _GNU_SOURCE
 #include <dirent.h>
 #include <ftw.h>
+#include <spawn.h>
 #include <stdio.h>
 #include <stdlib.h>
 #include <string.h>
 #include <strings.h>
 #include <sys/stat.h>
+#include <sys/wait.h>
 #include <unistd.h>
 #include <wimlib.h>
 
@@ -72,19 +77,38 @@ static char *winpath(const wchar16 *w)
     return out;
 }
 
-static char *recordpath(const char *mount)
+/* the mount folder's name with ext appended */
+static char *aside(const char *mount, const char *ext)
 {
     char *r;
     size_t n = strlen(mount);
     while (n > 1 && mount[n - 1] == '/')
         n--;
-    asprintf(&r, "%.*s.wimmount", (int)n, mount);
+    asprintf(&r, "%.*s%s", (int)n, mount, ext);
     return r;
 }
 
 static int unlinkone(const char *path, const struct stat *st, int type, struct FTW *f)
 {
-    return f->level ? remove(path) : 0;
+    return remove(path);
+}
+
+/* Runs a program (looked up on PATH) and waits for it. */
+static void run(char *const argv[])
+{
+    pid_t pid;
+    if (posix_spawnp(&pid, argv[0], NULL, NULL, argv, environ) == 0)
+        waitpid(pid, NULL, 0);
+}
+
+/* whether a file system is mounted at the folder */
+static int mounted(const char *dir)
+{
+    struct stat a, b;
+    char *up = aside(dir, "/..");
+    int m = stat(dir, &a) == 0 && stat(up, &b) == 0 && a.st_dev != b.st_dev;
+    free(up);
+    return m;
 }
 
 struct cmds { struct wimlib_update_command *c; size_t n; };
@@ -232,7 +256,7 @@ int WIMExportImage(handle *hImage, handle *hWim, int exportFlags)
 
 int WIMMountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int imageIndex, const wchar16 *tempPath)
 {
-    char *mount = winpath(mountPath), *path = winpath(wimFileName), *rec = NULL, *full = NULL;
+    char *mount = winpath(mountPath), *path = winpath(wimFileName), *rec = NULL, *full = NULL, *back = NULL;
     WIMStruct *wim = NULL;
     struct wimlib_wim_info info;
     DIR *d;
@@ -240,7 +264,7 @@ int WIMMountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int imag
     FILE *f;
     int ok = 0, used = 0;
 
-    if (!mount || !path || access(rec = recordpath(mount), F_OK) == 0 || !(full = realpath(path, NULL)) ||
+    if (!mount || !path || access(rec = aside(mount, ".wimmount"), F_OK) == 0 || !(full = realpath(path, NULL)) ||
         wimlib_open_wim(full, 0, &wim) || wimlib_get_wim_info(wim, &info) ||
         imageIndex < 1 || imageIndex > info.image_count)
         goto done;
@@ -250,27 +274,41 @@ int WIMMountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int imag
     while ((e = readdir(d)))
         used |= strcmp(e->d_name, ".") && strcmp(e->d_name, "..");
     closedir(d);
-    if (used || wimlib_extract_image(wim, imageIndex, mount, 0) || !(f = fopen(rec, "w")))
+    if (used)
+        goto done;
+    /* a backing folder without a record is left over: it goes first */
+    back = aside(mount, ".wimmount.d");
+    nftw(back, unlinkone, 16, FTW_DEPTH | FTW_PHYS);
+    if (wimlib_extract_image(wim, imageIndex, back, 0) ||
+        (run((char *[]){ "/drivers/wimmount", back, mount, NULL }), !mounted(mount))) {
+        nftw(back, unlinkone, 16, FTW_DEPTH | FTW_PHYS);
+        goto done;
+    }
+    if (!(f = fopen(rec, "w")))
         goto done;
     fprintf(f, "%s\n%d\nrw\n", full, imageIndex);
     ok = fclose(f) == 0;
 done:
     if (wim)
         wimlib_free(wim);
-    free(mount); free(path); free(rec); free(full);
+    free(mount); free(path); free(rec); free(full); free(back);
     return ok;
 }
 
 int WIMUnmountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int imageIndex, int commitChanges)
 {
-    char *mount = winpath(mountPath), *rec = NULL, path[4096], mode[8] = "";
+    char *mount = winpath(mountPath), *rec = NULL, *back = NULL, path[4096], mode[8] = "";
     WIMStruct *wim = NULL;
     struct wimlib_update_command *cmds = NULL;
     size_t count = 0, i;
     int index = 0, ok = 0;
     FILE *f;
 
-    if (!mount || !(f = fopen(rec = recordpath(mount), "r")))
+    if (!mount)
+        goto done;
+    run((char *[]){ "fusermount3", "-u", "-q", mount, NULL });
+    back = aside(mount, ".wimmount.d");
+    if (mounted(mount) || !(f = fopen(rec = aside(mount, ".wimmount"), "r")))
         goto done;
     ok = fscanf(f, "%4095[^\n] %d %7s", path, &index, mode) == 3;
     fclose(f);
@@ -288,7 +326,7 @@ int WIMUnmountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int im
             x.n = 0;
             ok = wimlib_iterate_dir_tree(wim, index, WIMLIB_WIM_ROOT_PATH, WIMLIB_ITERATE_DIR_TREE_FLAG_CHILDREN, rootchild, &x) == 0;
             cmds[count].op = WIMLIB_UPDATE_OP_ADD;
-            cmds[count].add.fs_source_path = mount;
+            cmds[count].add.fs_source_path = back;
             cmds[count].add.wim_target_path = WIMLIB_WIM_ROOT_PATH;
             ok = ok && wimlib_update_image(wim, index, cmds, count + 1, 0) == 0 && wimlib_overwrite(wim, 0, 0) == 0;
             for (i = 0; i < x.n; i++)
@@ -300,8 +338,8 @@ int WIMUnmountImage(const wchar16 *mountPath, const wchar16 *wimFileName, int im
         if (!ok)
             goto done;
     }
-    ok = nftw(mount, unlinkone, 16, FTW_DEPTH | FTW_PHYS) == 0 && remove(rec) == 0;
+    ok = nftw(back, unlinkone, 16, FTW_DEPTH | FTW_PHYS) == 0 && remove(rec) == 0;
 done:
-    free(mount); free(rec);
+    free(mount); free(rec); free(back);
     return ok;
 }
