@@ -22,9 +22,19 @@ Module Tools
         Return 1
     End Function
 
-    ' A Windows path as Debian's tools take it.
+    ' A Windows path as Debian's tools take it: "\" becomes "/", and each part of a full path that does not
+    ' exist as written is the entry whose name differs from it only in case, as Windows matches names.
     Function U(ByVal p As String) As String
-        Return p.Replace("\", "/")
+        p = p.Replace("\", "/")
+        If Not p.StartsWith("/") OrElse File.Exists(p) OrElse Directory.Exists(p) Then Return p
+        Dim r = ""
+        For Each part In p.Substring(1).Split("/"c)
+            If part <> "" AndAlso Not File.Exists(r & "/" & part) AndAlso Not Directory.Exists(r & "/" & part) AndAlso Directory.Exists(r & "/") Then
+                part = If(Directory.GetFileSystemEntries(r & "/").Select(AddressOf Path.GetFileName).FirstOrDefault(Function(n) String.Equals(n, part, StringComparison.OrdinalIgnoreCase)), part)
+            End If
+            r &= "/" & part
+        Next
+        Return r
     End Function
 
     ' A drive such as "E:" is the removable-drive stand-in: the folder named by STANDIN_USB_DRIVE.
