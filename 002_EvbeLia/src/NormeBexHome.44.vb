@@ -376,12 +376,12 @@ Partial Public Class NormeBexHome
                 File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount\windows\system32\OOBE\background.bmp", True)
                 Filex.Exists(OSFolder & "\sources\background_cli.bmp")
                 File.Copy(txt_more_bmp.Text.Trim, OSFolder & "\sources\background_cli.bmp", True)
-                Filex.Exists(temp & "RT_Mount_boot\sources\background.bmp")
-                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_boot\sources\background.bmp", True)
-                Filex.Exists(temp & "RT_Mount_boot\windows\system32\winpe.bmp")
-                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_boot\windows\system32\winpe.bmp", True)
-                Filex.Exists(temp & "RT_Mount_boot\windows\system32\setup.bmp")
-                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_boot\windows\system32\setup.bmp", True)
+                Filex.Exists(temp & "RT_Mount_Boot\sources\background.bmp")
+                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_Boot\sources\background.bmp", True)
+                Filex.Exists(temp & "RT_Mount_Boot\windows\system32\winpe.bmp")
+                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_Boot\windows\system32\winpe.bmp", True)
+                Filex.Exists(temp & "RT_Mount_Boot\windows\system32\setup.bmp")
+                File.Copy(txt_more_bmp.Text.Trim, temp & "RT_Mount_Boot\windows\system32\setup.bmp", True)
 
             End If
         Catch ex As Exception
