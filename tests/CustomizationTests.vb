@@ -70,12 +70,8 @@ Public Class CustomizationTests
         Dim setup = MakeSetupFolder(), src = MakeCustomizationFiles()
         Dim root = setup & "_work/", image = setup & "_work/RT_Mount"
         Directory.CreateDirectory(root)
-        Process.Start(New ProcessStartInfo("wimlib-imagex", "apply """ & setup & "/sources/install.wim"" 1 """ & image & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}).WaitForExit()
+        Assert.True(Holders.WimApi.WIMMountImage(image, setup & "/sources/install.wim", 1, Path.GetTempPath()))
         WriteTestHives(image)
-        ' The code also spells the image's folders windows\system32, Windows\system32 and Windows\resources.
-        For Each link In {"windows=Windows", "Windows/system32=System32", "Windows/resources=Resources"}
-            Process.Start("ln", "-s " & link.Split("="c)(1) & " """ & image & "/" & link.Split("="c)(0) & """").WaitForExit()
-        Next
         Dim stubs = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../002_EvbeLia/src/bin/Debug/net48/stubs"))
         Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("STANDIN_OPEN_LOG", root & "opened.txt")
@@ -167,6 +163,7 @@ Public Class CustomizationTests
             config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", lastFolder})
             [Call](f, "regUnMount")
             f.Dispose()
+            Holders.WimApi.WIMUnmountImage(image, Nothing, 1, False)
             For Each folder In {setup, root, src}
                 Directory.Delete(folder, True)
             Next

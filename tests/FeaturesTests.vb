@@ -8,6 +8,7 @@ Imports Xunit
 ' The form is built without Load (its startup checks end the process); the tables Load fills are given a few rows.
 ' Paths use "\" as the program does, so run with MONO_IOMAP=all (.ci/run).
 Public Class FeaturesTests
+    Implements IDisposable
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "features_" & Guid.NewGuid.ToString("N")) & "/"
 
     Private Function NewForm() As EvbeLia.NormeBexHome
@@ -24,17 +25,24 @@ Public Class FeaturesTests
         Return f
     End Function
 
+    ' The image: these files (a name ending in "/" a folder) in Windows 7's own folders, made into a .wim and mounted at
+    ' RT_Mount as the program mounts one (wimgapi).
     Private Sub Image(ParamArray files() As String)
-        Directory.CreateDirectory(root & "RT_Mount/Windows/Winsxs")
-        Directory.CreateDirectory(root & "RT_Mount/Windows/System32")
-        For Each f As String In files
+        For Each f As String In {"Windows/winsxs/", "Windows/System32/"}.Concat(files)
             If f.EndsWith("/") Then
-                Directory.CreateDirectory(root & "RT_Mount/" & f)
+                Directory.CreateDirectory(root & "stage/" & f)
             Else
-                Directory.CreateDirectory(Path.GetDirectoryName(root & "RT_Mount/" & f))
-                File.WriteAllText(root & "RT_Mount/" & f, "x")
+                Directory.CreateDirectory(Path.GetDirectoryName(root & "stage/" & f))
+                File.WriteAllText(root & "stage/" & f, "x")
             End If
         Next
+        Process.Start(New ProcessStartInfo("wimlib-imagex", "capture """ & root & "stage"" """ & root & "image.wim""") With {.UseShellExecute = False, .RedirectStandardOutput = True}).WaitForExit()
+        Assert.True(Holders.WimApi.WIMMountImage(root & "RT_Mount", root & "image.wim", 1, Path.GetTempPath()))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Holders.WimApi.WIMUnmountImage(root & "RT_Mount", Nothing, 1, False)
+        Directory.Delete(root, True)
     End Sub
 
     Private Shared Function [Call](f As Object, name As String, ParamArray args() As Object) As Object
@@ -53,7 +61,7 @@ Public Class FeaturesTests
     <Fact>
     Public Sub TreesAreFilledPrunedByTheImageAndTickingGreysDependentRows()
         Image("Windows/System32/calc.exe", "Windows/notepad.exe", "Windows/System32/wusa.exe", "Windows/System32/gameux.dll",
-              "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/", "Windows/inf/1394.inf")
+              "Windows/winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/", "Windows/inf/1394.inf")
         Dim f = NewForm()
         Try
             [Call](f, "add_Features")
@@ -87,18 +95,14 @@ Public Class FeaturesTests
             Assert.Equal(Drawing.Color.Black, Ctl(f, "lv_Explorer_Context").FindItemWithText("Open With Notepad").ForeColor)
         Finally
             f.Dispose()
-            Directory.Delete(root, True)
         End Try
     End Sub
 
     <Fact>
     Public Sub CommitRemovesTickedComponentsAndServicesButKeepsSecureFiles()
         Image("Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Windows/System32/mspaint.exe", "Windows/notepad.exe",
-              "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/",
+              "Windows/winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none/",
               "Program Files/Microsoft Games/Chess/Chess.exe", "Windows/inf/1394.inf", "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1/")
-        ' The Secure files dialog reads the image's "windows\system32"; these links give this image that spelling too.
-        CreateSymlink(root & "RT_Mount/windows", "Windows")
-        CreateSymlink(root & "RT_Mount/Windows/system32", "System32")
         For Each svc In {"Fax", "Spooler"}
             Registry.LocalMachine.CreateSubKey("NormeBex1\ControlSet001\services\" & svc).Close()
         Next
@@ -131,7 +135,7 @@ Public Class FeaturesTests
             [Call](f, "Copysecurefiles")
 
             For Each gone In {"Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Program Files/Microsoft Games/Chess", "Windows/inf/1394.inf",
-                              "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1", "Windows/Winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none"}
+                              "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1", "Windows/winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none"}
                 Assert.False(File.Exists(root & "RT_Mount/" & gone) Or Directory.Exists(root & "RT_Mount/" & gone), gone)
             Next
             Assert.True(File.Exists(root & "RT_Mount/Windows/System32/mspaint.exe"), "a Secure file stays")
@@ -141,7 +145,6 @@ Public Class FeaturesTests
         Finally
             f.Dispose()
             Registry.LocalMachine.DeleteSubKeyTree("NormeBex1", False)
-            Directory.Delete(root, True)
         End Try
     End Sub
 
@@ -171,11 +174,6 @@ Public Class FeaturesTests
             Assert.Equal({"InboxGames=Disabled", "Chess=Disabled=InboxGames", "TelnetClient=Disabled"}, File.ReadAllLines(root & "RT_Mount/Windows/servicing/Features.txt"))
         Finally
             f.Dispose()
-            Directory.Delete(root, True)
         End Try
-    End Sub
-
-    Private Shared Sub CreateSymlink(link As String, target As String)
-        Process.Start(New ProcessStartInfo("ln", "-s """ & target & """ """ & link & """") With {.UseShellExecute = False}).WaitForExit()
     End Sub
 End Class

@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports Xunit
 
 ' Loading an image and saving it back (J1, J21 step 12): NormeBexHome's own members on TestImage's setup folder.
@@ -55,6 +56,61 @@ Public Class ImageTests
         Finally
             Directory.Delete(folder, True)
             If Directory.Exists(f.temp) Then Directory.Delete(f.temp, True)
+        End Try
+    End Sub
+
+    ' Home > Browse (J1) on Windows 7's own names: MountingImage loads image 2 with its installed driver listed, and a file
+    ' the program writes under another spelling of a folder (copyIcon's "windows\system32") is committed under the image's own.
+    <Fact>
+    Public Sub ImageWithWindows7NamesLoadsWithItsDriversAndCommitsUnderItsOwnNames()
+        Dim folder = TestImage.MakeSetupFolder()
+        Dim bin = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../002_EvbeLia/src/bin/Debug/net48"))
+        Dim tools = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Tools")
+        Directory.CreateDirectory(tools)
+        File.Copy(Path.Combine(bin, "7z.exe"), Path.Combine(tools, "Dism.EXE"), True)
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(bin, "stubs") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        ' The form's default instance, to which SelectOSIndex gives the chosen index; the dialog is answered with image 2,
+        ' a message box is noted and closed.
+        Dim forms = Type.GetType("EvbeLia.My.MyProject, EvbeLia").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim f As EvbeLia.NormeBexHome = forms.GetType.GetProperty("NormeBexHome").GetValue(forms)
+        f.temp = folder & "_temp/"
+        f.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
+        Dim messages As New List(Of String)
+        Dim answer As EventHandler = Sub()
+                                         For Each w As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible).ToList
+                                             If TypeOf w Is EvbeLia.SelectOSIndex Then
+                                                 CType(w.Controls.Find("2", True)(0), RadioButton).Checked = True
+                                                 CType(w.Controls.Find("btn_OK", True)(0), Button).PerformClick()
+                                             ElseIf w.GetType.Name = "MessageBoxForm" Then
+                                                 messages.Add(w.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w))
+                                                 w.DialogResult = DialogResult.Cancel
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        Try
+            Dim browse As ComboBox = f.GetType.GetProperty("cbo_Browse", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            browse.Items.Add(folder)
+            browse.SelectedIndex = 0
+            Assert.Empty(messages)
+            Assert.True(f.ismounted)
+            Dim drivers As ListView = f.GetType.GetProperty("lv_OldDriver", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            Assert.Equal("Net", Assert.Single(drivers.Items.Cast(Of ListViewItem)).Text)
+
+            File.WriteAllText(folder & "/icons.dll", "icons")
+            f.GetType.GetProperty("txt_CustomIcon", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f).Text = folder & "/icons.dll"
+            [Call](f, "copyIcon")
+            [Call](f, "UnMountImage", f.temp & "RT_Mount", folder & "\sources\install.wim", 2, True)
+            Dim image2 = WimDir(folder & "/sources/install.wim", 2)
+            Assert.Contains("/Windows/System32/imageres.dll", image2)
+            Assert.DoesNotContain("/windows", image2)
+        Finally
+            RemoveHandler Application.Idle, answer
+            [Call](f, "UnMountImage", f.temp & "RT_Mount", folder & "\sources\install.wim", 2, False)
+            [Call](f, "UnMountImage", f.temp & "RT_Mount_Boot", folder & "\sources\boot.wim", 2, False)
+            f.Dispose()
+            Directory.Delete(folder, True)
+            Directory.Delete(f.temp, True)
         End Try
     End Sub
 

@@ -9,7 +9,8 @@ Imports System.IO
 ''' Makes a small Windows-7-like setup folder with wimlib-imagex: sources/install.wim (two images whose
 ''' XML carries NAME, DESCRIPTION, FLAGS and WINDOWS ARCH, EDITIONID, LANGUAGES, VERSION),
 ''' sources/boot.wim (two images), boot/etfsboot.com, boot/bootsect.exe and the image files the
-''' program looks for. Names use the case the program uses.
+''' program looks for. Names use Windows 7's own case (Windows\System32, Windows\winsxs, Windows\Fonts,
+''' Windows\Resources\Themes, sources): a mounted image matches them in any case, as Windows does.
 ''' </summary>
 Public Module TestImage
 
@@ -25,7 +26,7 @@ Public Module TestImage
         For Each f In {"Windows/System32/config/SOFTWARE", "Windows/System32/config/SYSTEM", "Windows/System32/config/DEFAULT"}
             Write(stage, f, "")
         Next
-        For Each f In {"Windows/explorer.exe", "Windows/notepad.exe", "Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Windows/Winsxs/Manifests/x86_microsoft-windows-calc.manifest", "Users/Public/Documents/readme.txt", "Program Files/Windows Sidebar/Gadgets/Clock.Gadget/gadget.xml"}
+        For Each f In {"Windows/explorer.exe", "Windows/notepad.exe", "Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Windows/winsxs/Manifests/x86_microsoft-windows-calc.manifest", "Windows/Fonts/arial.ttf", "Users/Public/Documents/readme.txt", "Program Files/Windows Sidebar/Gadgets/Clock.Gadget/gadget.xml"}
             Placeholder(stage, f)
         Next
         Write(stage, "Windows/inf/oem1.inf", "[Version]" & vbLf & "Class=Net" & vbLf & "Provider=%Contoso%" & vbLf & "DriverVer=01/01/2010,1.0.0.0" & vbLf & vbLf & "[Manufacturer]" & vbLf & "%Contoso%=Contoso" & vbLf)
