@@ -113,14 +113,22 @@ Public Class FeaturesTests
                 Node(Ctl(f, "tv_PermanentlyRemove"), ticked).Checked = True
             Next
 
-            ' Secure files: when the dialog shows, mspaint.exe is put in its list and it is answered OK.
+            ' Secure files: when the dialog shows, mspaint.exe is added by its name, found in the image mounted under the
+            ' program's temp folder (a "File not found" box is closed), and it is answered OK.
             Dim forms = Type.GetType("EvbeLia.My.MyProject, EvbeLia").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
             Dim sf As Form = forms.GetType.GetProperty("savefiles").GetValue(forms)
+            Dim home As EvbeLia.NormeBexHome = forms.GetType.GetProperty("NormeBexHome").GetValue(forms)
+            home.temp = root
+            home.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
+            Dim notFound As EventHandler = Sub() Application.OpenForms.Cast(Of Form).Where(Function(w) w.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(w) w.DialogResult = DialogResult.OK)
+            AddHandler Application.Idle, notFound
             AddHandler sf.Shown, Sub()
-                                     CType(Ctl(sf, "lb_securefiles_list"), ListBox).Items.Add("mspaint.exe")
+                                     CType(Ctl(sf, "txt_securefiles_name"), TextBox).Text = "mspaint.exe"
+                                     CType(Ctl(sf, "btn_securefiles_add"), Button).PerformClick()
                                      sf.DialogResult = DialogResult.OK
                                  End Sub
             [Call](f, "btn_components_securefiles_Click", f, EventArgs.Empty)
+            RemoveHandler Application.Idle, notFound
 
             ' The Commit steps of the Components task (14.vb); the removal runs on bgw_Deletion as permanentlyRemove1 starts it.
             f.check_wimgapi = Nothing

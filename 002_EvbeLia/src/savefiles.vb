@@ -9,12 +9,12 @@ Public Class savefiles
         ' Entries are compared as exact strings, but the text box forces lower case, so entries
         ' are stored lower case and a different-case repeat counts as a duplicate.
         If lb_securefiles_list.Items.Contains(txt_securefiles_name.Text) = False Then
-            ' A name is accepted if it exists under System32 or fonts in the temp mount folder,
-            ' with System32 checked first.
-            If IO.File.Exists(IO.Path.GetTempPath() + "RT_Mount\Windows\System32\" + txt_securefiles_name.Text) = True Then
+            ' A name is accepted if it exists under System32 or fonts in the mount folder under the
+            ' program's temp folder, with System32 checked first.
+            If IO.File.Exists(NormeBexHome.temp + "RT_Mount\Windows\System32\" + txt_securefiles_name.Text) = True Then
                 lb_securefiles_list.Items.Add(txt_securefiles_name.Text)
                 txt_securefiles_name.Text = ""
-            ElseIf IO.File.Exists(IO.Path.GetTempPath() + "RT_Mount\Windows\fonts\" + txt_securefiles_name.Text) = True Then
+            ElseIf IO.File.Exists(NormeBexHome.temp + "RT_Mount\Windows\fonts\" + txt_securefiles_name.Text) = True Then
                 lb_securefiles_list.Items.Add(txt_securefiles_name.Text)
                 txt_securefiles_name.Text = ""
             Else
