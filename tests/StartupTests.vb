@@ -14,7 +14,8 @@ Public Class StartupTests
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim p = Process.Start(info)
         Try
-            Dim find = Process.Start(New ProcessStartInfo("timeout", "90 xdotool search --sync --onlyvisible --name ""Load last session settings""") With {.UseShellExecute = False})
+            ' Each window is searched for again until found: a search that meets the closing splash window ends with an X error.
+            Dim find = Process.Start(New ProcessStartInfo("timeout", "90 sh -c ""until xdotool search --onlyvisible --name 'Load last session settings'; do sleep 0.5; done""") With {.UseShellExecute = False})
             find.WaitForExit()
             Assert.Equal(0, find.ExitCode)
             Assert.False(p.HasExited)
@@ -22,7 +23,7 @@ Public Class StartupTests
             p.Refresh()
             Assert.Equal(ProcessPriorityClass.High, p.PriorityClass)
             Dim second = Process.Start(info)
-            find = Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name ""^EvbeLia$""") With {.UseShellExecute = False})
+            find = Process.Start(New ProcessStartInfo("timeout", "60 sh -c ""until xdotool search --onlyvisible --name '^EvbeLia$'; do sleep 0.5; done""") With {.UseShellExecute = False})
             find.WaitForExit()
             If Not second.HasExited Then second.Kill()
             Assert.Equal(0, find.ExitCode)
