@@ -19,14 +19,9 @@ Public Class Cleaning
             pb_Cleaning.Value = i
             Application.DoEvents()
             ' An image still mounted in one of the two mount folders is unmounted without commit
-            ' first; a mount folder goes only when empty, so a still-mounted image is never deleted.
+            ' first, with the Tools folder's Dism.exe as the main form starts its tools; a mount folder goes only when empty, so a still-mounted image is never deleted.
             If i < 2 AndAlso Directory.Exists(items(i)) AndAlso Directory.GetFileSystemEntries(items(i)).Length > 0 Then
-                Dim dism As New Process
-                dism.StartInfo = New ProcessStartInfo(appData & "\Tools\Dism.exe", "/Unmount-Wim /MountDir:""" & items(i) & """ /Discard") With {.CreateNoWindow = True, .UseShellExecute = False}
-                dism.Start()
-                While Not dism.WaitForExit(100)
-                    Application.DoEvents()
-                End While
+                NormeBexHome.runTool("Dism.exe", "/Unmount-Wim /MountDir:""" & items(i) & """ /Discard")
             End If
             If Not (i < 2 AndAlso Directory.Exists(items(i)) AndAlso Directory.GetFileSystemEntries(items(i)).Length > 0) Then
                 Remove(items(i))

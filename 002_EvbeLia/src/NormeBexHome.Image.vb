@@ -139,7 +139,7 @@ Partial Public Class NormeBexHome
     ''' Runs a tool from %APPDATA%\Tools without a window and, unless told not to, waits for it
     ''' while the form keeps painting. Returns its exit code, or -1 when it could not be started.
     ''' </summary>
-    Private Function runTool(ByVal tool As String, ByVal arguments As String, Optional ByVal waitExit As Boolean = True) As Integer
+    Friend Function runTool(ByVal tool As String, ByVal arguments As String, Optional ByVal waitExit As Boolean = True) As Integer
         Try
             procinfo = New Process
             With procinfo.StartInfo
