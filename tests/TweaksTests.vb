@@ -113,16 +113,20 @@ Public Class TweaksTests
     End Sub
 
     ' Un-Attended > OEM logo: the dialog gives a "/" path; Commit names the logo by its file name and copies it there.
+    ' The RunOnce batch goes to Windows\Setup\scripts, which the image does not have yet.
     <Fact>
     Public Sub PickedLogoIsNamedAndCopiedUnderOobe()
         Dim f As EvbeLia.NormeBexHome = DefaultForm("NormeBexHome")
-        f.OSFolder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "TweaksTests_" & Path.GetRandomFileName())).FullName
+        f.OSFolder = MakeSetupFolder()
         f.temp = f.OSFolder & "/"
+        Assert.True(Holders.WimApi.WIMMountImage(f.temp & "RT_Mount", f.OSFolder & "/sources/install.wim", 2, Path.GetTempPath()))
         Directory.CreateDirectory(f.temp & "RT_Mount/Windows/System32/oobe")
         Dim logo = f.OSFolder & "/oem.bmp"
         Using bmp As New Drawing.Bitmap(4, 4)
             bmp.Save(logo, Drawing.Imaging.ImageFormat.Bmp)
         End Using
+        File.WriteAllText(f.OSFolder & "/first.bat", "echo first start")
+        Ctl(f, "txt_custombat_browse").Text = f.OSFolder & "/first.bat"
         Registry.LocalMachine.CreateSubKey("NormeBex").Close()
         Dim dialog As OpenFileDialog = Ctl(f, "OpenFileDialog1")
         dialog.InitialDirectory = f.OSFolder
@@ -141,11 +145,14 @@ Public Class TweaksTests
             Run(f, "MakeXML")
             Assert.Equal("C:\Windows\System32\oobe\oem.bmp", Value("NormeBex\Microsoft\Windows\CurrentVersion\OEMInformation", "Logo"))
             Assert.True(File.Exists(f.temp & "RT_Mount/Windows/System32/oobe/oem.bmp"))
+            Assert.Equal("echo first start", File.ReadAllText(f.temp & "RT_Mount/Windows/Setup/scripts/runonce.bat"))
             Assert.Equal("C:\Windows\System32\oobe\oem.bmp", XDocument.Load(f.OSFolder & "/autounattend.xml").Descendants(Unattend + "Logo").Single().Value)
         Finally
             answer.Dispose()
             Ctl(f, "pic_general_Logo").Tag = Nothing
+            Ctl(f, "txt_custombat_browse").Text = ""
             Registry.LocalMachine.DeleteSubKeyTree("NormeBex", False)
+            Holders.WimApi.WIMUnmountImage(f.temp & "RT_Mount", Nothing, 2, False)
             Directory.Delete(f.OSFolder, True)
         End Try
     End Sub

@@ -153,6 +153,9 @@ Partial Public Class NormeBexHome
         Try
             If System.IO.File.Exists(txt_custombat_browse.Text.Trim()) Then
                 Filex.Exists(temp + "RT_Mount\Windows\setup\scripts\runonce.bat")
+                If Not Directory.Exists(temp & "RT_Mount\Windows\Setup\scripts") Then
+                    Directory.CreateDirectory(temp & "RT_Mount\Windows\Setup\scripts")
+                End If
                 System.IO.File.Copy(txt_custombat_browse.Text.Trim(), (temp + "RT_Mount\Windows\setup\scripts\runonce.bat"), True)
             End If
         Catch ex
