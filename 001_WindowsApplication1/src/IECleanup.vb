@@ -4,7 +4,7 @@ Public Class IECleanup
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' CreateSubKey opens or creates the Run key, so a missing key never throws. The path match
         ' is exact after lowercasing, so a trailing backslash fails it.
-        If Application.StartupPath.ToLower.Trim = "c:\windows\setup\scripts" And _
+        If Application.StartupPath.ToLower.Trim = "c:\windows\setup\scripts" AndAlso _
             Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\Currentversion\Run").GetValue("IECleanup") IsNot Nothing Then
 
             Shell("cmd.exe /c del ""%userprofile%\AppData\Roaming\Microsoft\Windows\Start Menu\Programs\Accessories\System Tools\Internet Explorer (No Add-ons).lnk"" /Q /F", AppWinStyle.Hide)
