@@ -100,8 +100,10 @@ Public Class AddUser
         txt_password5.Text = ""
         txt_username1.Text = ""
 
+        If Not NormeBexHome.chk_OOBE_SkipMachineOOBE.Enabled Then
+            NormeBexHome.chk_OOBE_SkipMachineOOBE.Checked = False
+        End If
         NormeBexHome.chk_OOBE_SkipMachineOOBE.Enabled = True
-        NormeBexHome.chk_OOBE_SkipMachineOOBE.Checked = False
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_OK.Click
