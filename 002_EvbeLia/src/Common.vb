@@ -36,7 +36,7 @@ Public Class DriverDetails
     Public Shared Function FindVolumeClose(ByVal entrypoint As IntPtr) As Boolean
     End Function
     <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True, EntryPoint:="GetVolumePathNamesForVolumeName")> _
-    Public Shared Function GetVolumePathNamesForVolumeName(ByVal lpszVolumeName As StringBuilder, ByVal lpszVolumePath As StringBuilder, ByVal cchbufferLength As UInteger, ByVal cchbufferlength1 As ULong) As Boolean
+    Public Shared Function GetVolumePathNamesForVolumeName(ByVal lpszVolumeName As StringBuilder, ByVal lpszVolumePath As StringBuilder, ByVal cchbufferLength As UInteger, ByRef cchbufferlength1 As ULong) As Boolean
     End Function
     <DllImport("kernel32.dll", CharSet:=CharSet.Auto, SetLastError:=True, EntryPoint:="GetDriveType")> _
     Public Shared Function GetDriveType(ByVal deviceName As String) As Integer
@@ -45,7 +45,7 @@ Public Class DriverDetails
     Public Shared Function QueryDosDevice(ByVal lpszVolumeName As String, ByVal deviceName As StringBuilder, ByVal cchbufferLength As UInteger) As Boolean
     End Function
 
-    Private Const INVALID_HANDLE_VALUE As UInteger = 1280
+    Private Shared ReadOnly INVALID_HANDLE_VALUE As IntPtr = New IntPtr(-1)
     ''' <summary>
     ''' Returns a Hashtable keyed 1..n, one entry per fixed volume that has a mount path. Each value
     ''' is {disk index from 0, partition number from 1, label, drive letter without backslash, total
@@ -64,6 +64,7 @@ Public Class DriverDetails
         Dim count1 As Integer = 0
         Dim SATA_HDD_Hash As Hashtable = New Hashtable()
         Dim dicHardDiskList As New Hashtable
+        Dim entrypoint As IntPtr = IntPtr.Zero
         Try
 
 
@@ -89,12 +90,11 @@ Public Class DriverDetails
             Dim volumepathnames As New StringBuilder(BufferLength, BufferLength)
             Dim VolumePathName_returned As New StringBuilder(BufferLength, BufferLength)
             Dim Dosdeviceneeded As New StringBuilder(BufferLength, BufferLength)
-            Dim entrypoint As IntPtr
             entrypoint = FindFirstVolume(volumepathnames, BufferLength)
             i = 1
             count = 1
             Do
-                If CType(entrypoint, UInt32) = INVALID_HANDLE_VALUE Then
+                If entrypoint = INVALID_HANDLE_VALUE Then
                     Console.WriteLine("Error")
                 Else
                     If GetVolumePathNamesForVolumeName(volumepathnames, VolumePathName_returned, BufferLength, CharacterCount) Then
@@ -128,14 +128,16 @@ Public Class DriverDetails
                 End If
             Loop While FindNextVolume(entrypoint, volumepathnames, BufferLength)
 
-            ' The search handle from FindFirstVolume is closed here, once, after the loop.
+            ' On success the search handle from FindFirstVolume is closed here, once, after the loop.
             Dim ret As Boolean = FindVolumeClose(entrypoint)
+            entrypoint = IntPtr.Zero
 
             If ret Then
                 Console.WriteLine("True")
             End If
 
         Catch e As Exception
+            If entrypoint <> IntPtr.Zero AndAlso entrypoint <> INVALID_HANDLE_VALUE Then FindVolumeClose(entrypoint)
             Return Nothing
         End Try
         Return dicHardDiskList
