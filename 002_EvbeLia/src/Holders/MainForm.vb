@@ -682,7 +682,7 @@ Partial Public NotInheritable Class MainForm
     ''' already marshals strings as ANSI, so moving to the W entry point also needs Unicode added to
     ''' the declaration.
     ''' </summary>
-    Private Declare Function InternetCheckConnectionA Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Long, ByVal dwReserved As Long) As Boolean
+    Private Declare Function InternetCheckConnectionA Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Boolean
     Private _toolTip As ToolTip
 
     ''' <summary>
