@@ -367,7 +367,7 @@ Public NotInheritable Class WimApi
     ''' <param name="splitFlags">Flags that control the split.</param>
     ''' <returns>If the function succeeds, the return value is TRUE.If the function fails, the return value is FALSE. For more information about the error, call GetLastError.</returns>
     <DllImport("NormeBex\wimgapi.dll", EntryPoint:="WIMSplitFile", ExactSpelling:=True, CharSet:=CharSet.Unicode, SetLastError:=True, CallingConvention:=CallingConvention.StdCall)>
-    Public Shared Function WIMSplitFile(ByVal hWim As IntPtr, ByVal partPath As String, ByRef partSize As Integer, ByVal splitFlags As Integer) As Boolean
+    Public Shared Function WIMSplitFile(ByVal hWim As IntPtr, ByVal partPath As String, ByRef partSize As Long, ByVal splitFlags As Integer) As Boolean
     End Function
 
     'https://msdn.microsoft.com/en-us/library/windows/desktop/dd834932.aspx
