@@ -32,10 +32,16 @@ Public Class ListViewColoredHeaders
     End Sub
 
     Private Sub ListViewColoredHeaders_DrawSubItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawListViewSubItemEventArgs) Handles Me.DrawSubItem
-        ' The image fills the whole cell, and the default drawing then runs after this handler
-        ' returns.
-        e.Graphics.DrawImage(My.Resources.Hard_drive_32, e.Bounds)
-        e.DrawDefault = True
+        ' The image fills the blank first cell, where no default drawing runs after this handler
+        ' returns; the other cells are drawn by default.
+        If e.ColumnIndex = 0 Then
+            Using img As Bitmap = My.Resources.Hard_drive_32
+                e.Graphics.DrawImage(img, e.Bounds)
+            End Using
+            e.DrawDefault = False
+        Else
+            e.DrawDefault = True
+        End If
     End Sub
 
 End Class
