@@ -72,15 +72,20 @@ Partial Public Class NormeBexHome
         Try
             Dim strSubKeyName As String = ""
 
-            ' CreateSubKey opens the key, or creates it if it is absent, so a missing wimmount key
-            ' yields an empty name list rather than Nothing. Opening HKLM this way needs write
-            ' access. Any exception lands in the empty Catch below and startup goes on.
-            For Each strSubKeyName In Registry.LocalMachine.CreateSubKey("software\microsoft\wimmount\mounted images").GetSubKeyNames()
-                ' Leaving at once keeps strSubKeyName set to the first subkey name, so only the
-                ' first mounted image listed is examined. When there are no subkeys the variable
-                ' keeps its initial "".
-                Exit For
-            Next
+            ' OpenSubKey opens the key read-only and returns Nothing when it is absent, so a
+            ' missing wimmount key leaves strSubKeyName at its initial "". The handle is released
+            ' when the Using block ends. Any exception lands in the empty Catch below and startup
+            ' goes on.
+            Using mountedImagesKey As RegistryKey = Registry.LocalMachine.OpenSubKey("software\microsoft\wimmount\mounted images", False)
+                If mountedImagesKey IsNot Nothing Then
+                    For Each strSubKeyName In mountedImagesKey.GetSubKeyNames()
+                        ' Leaving at once keeps strSubKeyName set to the first subkey name, so only the
+                        ' first mounted image listed is examined. When there are no subkeys the variable
+                        ' keeps its initial "".
+                        Exit For
+                    Next
+                End If
+            End Using
 
             ' An empty or blank name means no mounted image is recorded, and the whole check is
             ' skipped.
@@ -1001,7 +1006,7 @@ Partial Public Class NormeBexHome
         ht_UserLocale.Add("Uighur (PRC)", "ug-CN")
         ht_UserLocale.Add("Ukrainian (Ukraine)", "uk-UA")
         ht_UserLocale.Add("Upper Sorbian (Germany)", "wen-DE")
-        ht_UserLocale.Add("Urdu (India)", "tr-IN")
+        ht_UserLocale.Add("Urdu (India)", "ur-IN")
         ht_UserLocale.Add("Urdu (Pakistan)", "ur-PK")
         ht_UserLocale.Add("Uzbek (Uzbekistan, Cyrillic)", "uz-Cyrl-UZ")
         ht_UserLocale.Add("Uzbek (Uzbekistan, Latin)", "uz-Latn-UZ")
