@@ -109,6 +109,7 @@ Partial Public Class NormeBexHome
                         End If
                     Loop Until str Is Nothing
                     procoutput.Close()
+                    procinfo.Close()
                     ' A fresh array is made for each package. When several .txt files carry the
                     ' same key, the last file read wins. Slot 4 is never filled here, so the last
                     ' column shows Un-known.
@@ -319,15 +320,17 @@ Partial Public Class NormeBexHome
                     End If
                 ElseIf str.ToUpper.Contains("[MANUFACTURER]") Then
                     str = oFile1.ReadLine
-                    Do While (str = "")
+                    Do While (Not str Is Nothing AndAlso str = "")
                         str = oFile1.ReadLine
                     Loop
                     ' Takes the first non-blank line under [Manufacturer] and drops everything up
                     ' to "=". For %Mfg%=Models,NTx86,NTamd64 this keeps Models,NTx86,NTamd64,
                     ' whose architecture suffixes drive the mismatch check. A line without "=" is
                     ' kept whole, since InStr returns 0.
-                    DriverInfo(4) = Mid(str.ToString, InStr(str, "=") + 1)
-                    ex_count = ex_count + 1
+                    If Not str Is Nothing Then
+                        DriverInfo(4) = Mid(str.ToString, InStr(str, "=") + 1)
+                        ex_count = ex_count + 1
+                    End If
                 ElseIf ex_count = 5 Then
                     Exit Do
                 End If
@@ -448,14 +451,17 @@ Partial Public Class NormeBexHome
                 End If
 
 
-                ' Only cell texts are swapped, not the items, so BackColor and Tag stay at their
-                ' row positions. Only the first selected item moves.
+                ' Cell texts and the row BackColor are swapped, not the items, so Tag stays at its
+                ' row position. Only the first selected item moves.
                 Dim totalSubItems As Int32 = .Items(selectedIndex).SubItems.Count - 1
                 For subItemCount As Int32 = 0 To totalSubItems
                     Dim subItemText As String = .Items(selectedIndex + swapWith).SubItems(subItemCount).Text
                     .Items(selectedIndex + swapWith).SubItems(subItemCount).Text = .Items(selectedIndex).SubItems(subItemCount).Text
                     .Items(selectedIndex).SubItems(subItemCount).Text = subItemText
                 Next
+                Dim itemBackColor As Color = .Items(selectedIndex + swapWith).BackColor
+                .Items(selectedIndex + swapWith).BackColor = .Items(selectedIndex).BackColor
+                .Items(selectedIndex).BackColor = itemBackColor
 
                 ' Restore selection
                 .Items(selectedIndex).Selected = False

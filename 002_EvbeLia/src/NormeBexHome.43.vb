@@ -345,6 +345,7 @@ Partial Public Class NormeBexHome
             End If
         Loop Until value Is Nothing
         sOut.Close()
+        procinfo.Close()
 
 
         Dim str_values(4) As String
