@@ -26,6 +26,7 @@ Partial Public Class NormeBexHome
                 End If
                 Dim NormeBexPI As New System.IO.FileStream(temp & "RT_Mount\Windows\Setup\scripts\NormeBexPI.log", IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
                 Dim sw As New StreamWriter(NormeBexPI)
+                Try
                 ' The first line is always "Manual=True" or "Manual=False"; the application lines
                 ' follow it.
                 sw.WriteLine("Manual=" & rb_Application_manual.Checked.ToString)
@@ -41,8 +42,10 @@ Partial Public Class NormeBexHome
                     sw.WriteLine(lvt.SubItems(0).Text & "=C:\Windows\setup\scripts\" & folders(folders.Length - 1) & "$" & lvt.SubItems(1).Text)
                 Next
 
-                sw.Close()
-                NormeBexPI.Close()
+                Finally
+                    sw.Close()
+                    NormeBexPI.Close()
+                End Try
             End If
             If Not pic_App_inst.Tag Is Nothing Then
                 If File.Exists(pic_App_inst.Tag) Then
