@@ -104,6 +104,7 @@ Partial Public Class NormeBexHome
                         End If
 
                         Filex.Exists(temp + "RT_Mount\Windows\Setup\scripts\7Litecmd.exe")
+                        Directory.CreateDirectory(temp + "RT_Mount\Windows\Setup\scripts")
                         ' Overwrite is on so a rerun replaces an earlier copy.
                         File.Copy(Application.StartupPath + "\7Litecmd.exe", temp + "RT_Mount\Windows\Setup\scripts\7Litecmd.exe", True)
                     End If
@@ -150,6 +151,7 @@ Partial Public Class NormeBexHome
                     End With
                     procinfo.Start()
                     process_priority()
+                    Dim outputTask As System.Threading.Tasks.Task(Of String) = procinfo.StandardOutput.ReadToEndAsync()
                     ' DoEvents keeps the form responsive while WaitForExit polls every 100 ms.
                     Do
                         Application.DoEvents()
@@ -182,7 +184,7 @@ Partial Public Class NormeBexHome
 
                     ' The split is on CR only, so every piece after the first starts with an LF.
                     ' The Trim calls below remove it before names are looked up.
-                    Dim line() As String = procinfo.StandardOutput.ReadToEnd.Split(New [Char]() {ControlChars.Cr})
+                    Dim line() As String = outputTask.Result.Split(New [Char]() {ControlChars.Cr})
                     ' The thirteenth line of DISM output is read as a comma-separated list of
                     ' feature names. Names with no matching tree node are dropped.
                     If line.Length > 12 Then
@@ -244,6 +246,7 @@ Partial Public Class NormeBexHome
                     End With
                     procinfo.Start()
                     process_priority()
+                    Dim outputTask As System.Threading.Tasks.Task(Of String) = procinfo.StandardOutput.ReadToEndAsync()
                     Do
                         Application.DoEvents()
                         increment = sw_ProgressBar.Elapsed.TotalSeconds
@@ -267,7 +270,7 @@ Partial Public Class NormeBexHome
                             lbl_log_timing.Text = rm.GetString("Please wait until the current proccess is finished!")
                         End If
                     Loop While Not procinfo.WaitForExit(100)
-                    Dim line() As String = procinfo.StandardOutput.ReadToEnd.Split(New [Char]() {ControlChars.Cr})
+                    Dim line() As String = outputTask.Result.Split(New [Char]() {ControlChars.Cr})
 
                     If line.Length > 12 Then
                         Dim F_List As New ArrayList(line(12).Split(","))
@@ -310,6 +313,7 @@ Partial Public Class NormeBexHome
                     .RedirectStandardOutput = True
                 End With
                 procinfo.Start()
+                Dim outputTask As System.Threading.Tasks.Task(Of String) = procinfo.StandardOutput.ReadToEndAsync()
                 Do
                     Application.DoEvents()
                     increment = sw_ProgressBar.Elapsed.TotalSeconds
@@ -321,7 +325,7 @@ Partial Public Class NormeBexHome
                 Loop While Not procinfo.WaitForExit(100)
                 ' Output is read before the recursive call below, because that call replaces
                 ' procinfo with a new process.
-                Dim line() As String = procinfo.StandardOutput.ReadToEnd.Split(New Char() {ControlChars.Cr})
+                Dim line() As String = outputTask.Result.Split(New Char() {ControlChars.Cr})
 
                 If line.Length > 12 Then
                     Dim NewList As New ArrayList(line(12).Split(","))
