@@ -124,7 +124,7 @@ Partial Public Class NormeBexHome
 
 
 
-                    If Not rtxt_des.Text.ToUpper.Contains("WINDOWS 7") Then
+                    If Not lbl_OS_Descriptions.Text.ToUpper.Contains("WINDOWS 7") Then
                         cbo_Browse.Enabled = True
                         btn_Browse.Enabled = True
                         btn_home_changetemp.Enabled = chk_home_changetemp.Checked
@@ -373,7 +373,7 @@ Partial Public Class NormeBexHome
 
 
 
-                        Dim readlog As New StreamReader(temp & "RT_Mount\Windows\Setup\scripts\NormeBexPI.log")
+                        Using readlog As New StreamReader(temp & "RT_Mount\Windows\Setup\scripts\NormeBexPI.log")
                         log = ""
                         intr = 1
 
@@ -471,6 +471,7 @@ Partial Public Class NormeBexHome
                         completeProgress(pb_Home, lbl_Home_percentage)
 
                         readlog.Close()
+                        End Using
 
                     End If
 
@@ -560,7 +561,7 @@ Partial Public Class NormeBexHome
                         If Not Directory.Exists(temp & "RT_Backup") Then
                             Directory.CreateDirectory(temp & "RT_Backup")
                         End If
-                        Dim sreader = New StreamReader(Application.StartupPath & "\backup\backup.txt")
+                        Using sreader = New StreamReader(Application.StartupPath & "\backup\backup.txt")
                         Dim linedata = sreader.ReadLine()
                         While Not linedata Is Nothing
 
@@ -587,8 +588,12 @@ Partial Public Class NormeBexHome
                                                 File.Copy(temp & "RT_Mount\windows\system32\" & m_Image_defult & "\" & linedata & ".mui", temp & "RT_Backup\" & m_Image_defult & "\" & linedata & ".mui", True)
 
                                                 If m_Image_defult.ToLower.Trim <> "en-us" Then
-                                                    Filex.Exists(temp & "RT_Mount\windows\system32\en-US\" & linedata & ".mui")
-                                                    File.Copy(temp & "RT_Mount\windows\system32\en-US\" & linedata & ".mui", temp & "RT_Backup\en-US\" & linedata & ".mui", True)
+                                                    If Filex.Exists(temp & "RT_Mount\windows\system32\en-US\" & linedata & ".mui") Then
+                                                        If Not Directory.Exists(temp & "RT_Backup\en-US") Then
+                                                            Directory.CreateDirectory(temp & "RT_Backup\en-US")
+                                                        End If
+                                                        File.Copy(temp & "RT_Mount\windows\system32\en-US\" & linedata & ".mui", temp & "RT_Backup\en-US\" & linedata & ".mui", True)
+                                                    End If
                                                 End If
                                             End If
 
@@ -628,6 +633,9 @@ Partial Public Class NormeBexHome
 
                                                         If m_Image_defult.ToLower.Trim <> "en-us" Then
                                                             If (Filex.Exists(temp & "RT_Mount\windows\syswow64\en-US\" & linedata & ".mui")) Then
+                                                                If Not Directory.Exists(temp & "RT_Backup\64\en-US") Then
+                                                                    Directory.CreateDirectory(temp & "RT_Backup\64\en-US")
+                                                                End If
                                                                 File.Copy(temp & "RT_Mount\windows\syswow64\en-US\" & linedata & ".mui", temp & "RT_Backup\64\en-US\" & linedata & ".mui", True)
                                                             End If
                                                         End If
@@ -666,9 +674,11 @@ Partial Public Class NormeBexHome
                             End If
                             linedata = sreader.ReadLine()
                         End While
+                        End Using
 
 
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
 
 
