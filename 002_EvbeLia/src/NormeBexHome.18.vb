@@ -57,9 +57,9 @@ Partial Public Class NormeBexHome
                 Do
                     ' Only the line directly after [VisualStyles] is tested for PATH. If it is not
                     ' a Path line, scanning goes on through the rest of the file.
-                    If lineTheme.ToLower.Contains("[visualstyles]") Then
+                    If lineTheme IsNot Nothing AndAlso lineTheme.ToLower.Contains("[visualstyles]") Then
                         lineTheme = sr.ReadLine()
-                        If lineTheme.ToUpper.Contains("PATH") Then
+                        If lineTheme IsNot Nothing AndAlso lineTheme.ToUpper.Contains("PATH") Then
                             Try
                                 Dim arr_line As String() = lineTheme.Split("\"c)
                                 Dim theme_fullname As String = ""
@@ -94,6 +94,7 @@ Partial Public Class NormeBexHome
                                 ' The Finally closes the reader and stream a second time.
                                 Exit Do
                             Catch ex As Exception
+                                Exit Do
                             Finally
                                 If sr IsNot Nothing Then sr.Close()
                                 If fs IsNot Nothing Then fs.Close()
@@ -102,6 +103,8 @@ Partial Public Class NormeBexHome
                     End If
                     lineTheme = sr.ReadLine()
                 Loop While lineTheme IsNot Nothing
+                sr.Close()
+                fs.Close()
             Next
         End If
 #End Region
@@ -176,9 +179,10 @@ Partial Public Class NormeBexHome
             ' scripts folder, is ignored and leaves the picture as it was.
             For Each iFS As String In Directory.GetFiles(temp & "RT_Mount\Windows\setup\scripts", "RT_LOGO.*")
                 pic_App_inst.Tag = iFS
-                Dim ima As Image = Image.FromFile(iFS)
-                ima = ima.GetThumbnailImage(545, 85, Nothing, Nothing)
-                pic_App_inst.Image = ima
+                Using src As Image = Image.FromFile(iFS)
+                    Dim ima As Image = src.GetThumbnailImage(545, 85, Nothing, Nothing)
+                    pic_App_inst.Image = ima
+                End Using
                 Exit For
             Next
         Catch ex As Exception
