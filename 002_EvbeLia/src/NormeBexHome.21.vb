@@ -53,6 +53,7 @@ Partial Public Class NormeBexHome
         ' Change the background color of each node.
         Dim mySolidBrush As New SolidBrush(Me.BackColor)
         e.Graphics.FillRectangle(mySolidBrush, e.Node.Bounds)
+        mySolidBrush.Dispose()
         TextRenderer.DrawText(e.Graphics, _
             e.Node.Text, _
             tv_PermanentlyRemove.Font, _
@@ -217,6 +218,7 @@ Handles tv_Features.NodeMouseHover
         ' Change the background color of each node.
         Dim mySolidBrush As New SolidBrush(Me.BackColor)
         e.Graphics.FillRectangle(mySolidBrush, e.Node.Bounds)
+        mySolidBrush.Dispose()
         TextRenderer.DrawText(e.Graphics, _
             e.Node.Text, _
             tv_Features.Font, _
@@ -413,7 +415,7 @@ Handles tv_PermanentlyRemove.NodeMouseHover
     ''' Leaving either list hides both edit combos.
     ''' </summary>
     Private Sub lv_ControlPanel_Remove_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_ControlPanel_Remove.MouseCaptureChanged
-        If Not lv_ControlPanel_Remove.Bounds.Contains(Cursor.Position) Then
+        If Not lv_ControlPanel_Remove.ClientRectangle.Contains(lv_ControlPanel_Remove.PointToClient(Cursor.Position)) Then
             cbo_ControlPanel_Remove.Visible = False
             cbo_ControlPanel_Add.Visible = False
         End If
@@ -508,7 +510,7 @@ Handles tv_PermanentlyRemove.NodeMouseHover
     End Sub
 
     Private Sub lv_ControlPanel_Add_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_ControlPanel_Add.MouseCaptureChanged
-        If Not lv_ControlPanel_Add.Bounds.Contains(Cursor.Position) Then
+        If Not lv_ControlPanel_Add.ClientRectangle.Contains(lv_ControlPanel_Add.PointToClient(Cursor.Position)) Then
             cbo_ControlPanel_Add.Visible = False
             cbo_ControlPanel_Remove.Visible = False
         End If

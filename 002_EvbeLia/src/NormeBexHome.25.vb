@@ -347,7 +347,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub lv_mediasounds_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_mediasounds.MouseCaptureChanged
-        If Not lv_mediasounds.Bounds.Contains(Cursor.Position) Then
+        If Not lv_mediasounds.ClientRectangle.Contains(lv_mediasounds.PointToClient(Cursor.Position)) Then
             cbo_Mediasounds.Visible = False
         End If
     End Sub
