@@ -93,7 +93,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub lv_Services_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Services.MouseCaptureChanged
-        If lv_Services.Bounds.Contains(Cursor.Position) = False Then
+        If lv_Services.ClientRectangle.Contains(lv_Services.PointToClient(Cursor.Position)) = False Then
             cbo_Service.Visible = False
         End If
     End Sub
@@ -130,11 +130,11 @@ Partial Public Class NormeBexHome
                 Dim rect As Rectangle = myServiceitem.SubItems.Item(1).Bounds
                 rect.X = rect.X + lv_Services.Left
                 rect.Y = rect.Y + lv_Services.Top
-                cbo_Service.Bounds = rect
 
                 If rect.Width + lv_Services.Columns.Item(0).Width + 15 > lv_Services.Width Then
                     rect.Width = lv_Services.Width - lv_Services.Columns.Item(0).Width - 20
                 End If
+                cbo_Service.Bounds = rect
 
 
                 cbo_Service.SelectedItem = myServiceitem.SubItems.Item(1).Text.Trim
@@ -286,7 +286,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub lv_System_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_System.MouseCaptureChanged
-        If lv_System.Bounds.Contains(Cursor.Position) = False Then
+        If lv_System.ClientRectangle.Contains(lv_System.PointToClient(Cursor.Position)) = False Then
             cbo_System.Visible = False
         End If
     End Sub
@@ -428,7 +428,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub lv_Explorer_Views_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Explorer_Views.MouseCaptureChanged
-        If lv_Explorer_Views.Bounds.Contains(Cursor.Position) = False Then
+        If lv_Explorer_Views.ClientRectangle.Contains(lv_Explorer_Views.PointToClient(Cursor.Position)) = False Then
             cbo_Explorer_View.Visible = False
         End If
     End Sub
@@ -499,7 +499,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub v_Explorer_Context_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Explorer_Context.MouseCaptureChanged
-        If lv_Explorer_Views.Bounds.Contains(Cursor.Position) = False Then
+        If lv_Explorer_Context.ClientRectangle.Contains(lv_Explorer_Context.PointToClient(Cursor.Position)) = False Then
             cbo_Explorer_View.Visible = False
         End If
     End Sub
@@ -566,7 +566,7 @@ Partial Public Class NormeBexHome
     End Sub
 
     Private Sub lv_Explorer_Shortcuts_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Explorer_Shortcuts.MouseCaptureChanged
-        If lv_Explorer_Shortcuts.Bounds.Contains(Cursor.Position) = False Then
+        If lv_Explorer_Shortcuts.ClientRectangle.Contains(lv_Explorer_Shortcuts.PointToClient(Cursor.Position)) = False Then
             cbo_Explorer_View.Visible = False
         End If
     End Sub
