@@ -59,7 +59,7 @@ Partial Public Class NormeBexHome
 	End Sub
 
 	Private Sub lv_VisualEffects_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_VisualEffects.MouseCaptureChanged
-		If lv_VisualEffects.Bounds.Contains(Cursor.Position) = False Then
+		If lv_VisualEffects.ClientRectangle.Contains(lv_VisualEffects.PointToClient(Cursor.Position)) = False Then
 			cbo_VisualEffects.Visible = False
 		End If
 	End Sub
@@ -181,7 +181,7 @@ Partial Public Class NormeBexHome
 	End Sub
 
 	Private Sub lv_InternetExplorer_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_InternetExplorer.MouseCaptureChanged
-		If lv_InternetExplorer.Bounds.Contains(Cursor.Position) = False Then
+		If lv_InternetExplorer.ClientRectangle.Contains(lv_InternetExplorer.PointToClient(Cursor.Position)) = False Then
 			cbo_InternetExplorer.Visible = False
 		End If
 	End Sub
@@ -208,10 +208,14 @@ Partial Public Class NormeBexHome
 	Private Sub lv_InternetExplorer_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lv_InternetExplorer.KeyUp
 		If e.KeyCode = Windows.Forms.Keys.Escape Or e.KeyCode = Windows.Forms.Keys.Enter Or e.KeyCode = Windows.Forms.Keys.Tab Then
 			' Unlike the other lists, keys pressed on this list itself also commit the combo text
-			' into the current row.
-			Me.myServiceitem.SubItems(1).Text = cbo_InternetExplorer.Text
+			' into the current row while the combo is shown.
+			If cbo_InternetExplorer.Visible AndAlso Not Me.myServiceitem Is Nothing Then
+				Me.myServiceitem.SubItems(1).Text = cbo_InternetExplorer.Text
+			End If
 			cbo_InternetExplorer.Visible = False
-			Me.myServiceitem.Focused = True
+			If Not Me.myServiceitem Is Nothing Then
+				Me.myServiceitem.Focused = True
+			End If
 		End If
 	End Sub
 
@@ -316,7 +320,7 @@ Partial Public Class NormeBexHome
 	End Sub
 
 	Private Sub lv_Desktop_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Desktop.MouseCaptureChanged
-		If lv_Desktop.Bounds.Contains(Cursor.Position) = False Then
+		If lv_Desktop.ClientRectangle.Contains(lv_Desktop.PointToClient(Cursor.Position)) = False Then
 			cbo_Desktop.Visible = False
 		End If
 	End Sub
@@ -395,7 +399,7 @@ Partial Public Class NormeBexHome
 	End Sub
 
 	Private Sub lv_Desktop_Taskbar_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_Desktop_Taskbar.MouseCaptureChanged
-		If lv_Desktop_Taskbar.Bounds.Contains(Cursor.Position) = False Then
+		If lv_Desktop_Taskbar.ClientRectangle.Contains(lv_Desktop_Taskbar.PointToClient(Cursor.Position)) = False Then
 			cbo_Desktop.Visible = False
 		End If
 	End Sub
@@ -468,7 +472,7 @@ Partial Public Class NormeBexHome
 	End Sub
 
 	Private Sub lv_MediaCenter_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_MediaCenter.MouseCaptureChanged
-		If lv_MediaCenter.Bounds.Contains(Cursor.Position) = False Then
+		If lv_MediaCenter.ClientRectangle.Contains(lv_MediaCenter.PointToClient(Cursor.Position)) = False Then
 			cbo_MediaCenter.Visible = False
 		End If
 	End Sub
