@@ -153,9 +153,9 @@ Partial Public Class NormeBexHome
                         ' Only the line right after the [VisualStyles] header is checked for PATH.
                         ' If it lacks PATH, scanning goes on and a later [VisualStyles] header can
                         ' still match.
-                        If txt.ToLower.Contains("[visualstyles]") Then
+                        If txt IsNot Nothing AndAlso txt.ToLower.Contains("[visualstyles]") Then
                             txt = sr.ReadLine
-                            If txt.ToUpper.Contains("PATH") Then
+                            If txt IsNot Nothing AndAlso txt.ToUpper.Contains("PATH") Then
                                 Try
                                     Dim t() As String
                                     t = txt.Split("\"c)
@@ -206,6 +206,8 @@ Partial Public Class NormeBexHome
                         End If
                         txt = sr.ReadLine
                     Loop Until txt Is Nothing
+                    sr.Close()
+                    fs.Close()
                 Else
                     Already &= IIf(Already = "", "", "," & vbNewLine) & FileName
                 End If
@@ -315,47 +317,55 @@ Partial Public Class NormeBexHome
                 ' Each drawn item also replaces the preview, so the picture follows whichever item
                 ' was drawn last, such as the one under the cursor in the open list.
                 picb_Themes_Preview.Visible = True
+                Dim oldPreview As System.Drawing.Image = picb_Themes_Preview.Image
                 Select Case e.Index
                     Case 0
-                        picb_Themes_Preview.Image = My.Resources._1.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._1)
                     Case 1
-                        picb_Themes_Preview.Image = My.Resources._2.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._2)
                     Case 2
-                        picb_Themes_Preview.Image = My.Resources._3.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._3)
                     Case 3
-                        picb_Themes_Preview.Image = My.Resources._4.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._4)
                     Case 4
-                        picb_Themes_Preview.Image = My.Resources._5.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._5)
                     Case 5
-                        picb_Themes_Preview.Image = My.Resources._6.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._6)
                     Case 6
-                        picb_Themes_Preview.Image = My.Resources._7.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._7)
                     Case 7
-                        picb_Themes_Preview.Image = My.Resources._8.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._8)
                     Case 8
-                        picb_Themes_Preview.Image = My.Resources._9.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._9)
                     Case 9
-                        picb_Themes_Preview.Image = My.Resources._10.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._10)
                     Case 10
-                        picb_Themes_Preview.Image = My.Resources._11.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._11)
                     Case 11
-                        picb_Themes_Preview.Image = My.Resources._12.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._12)
                     Case 12
-                        picb_Themes_Preview.Image = My.Resources._13.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._13)
                     Case 13
-                        picb_Themes_Preview.Image = My.Resources._14.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._14)
                     Case 14
-                        picb_Themes_Preview.Image = My.Resources._15.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._15)
                     Case 15
-                        picb_Themes_Preview.Image = My.Resources._16.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+                        picb_Themes_Preview.Image = ThemeThumb(My.Resources._16)
                     Case Else
                         picb_Themes_Preview.Image = Nothing
                 End Select
+                If oldPreview IsNot Nothing Then oldPreview.Dispose()
             End If
         Catch ex As Exception
 
         End Try
     End Sub
+
+    Private Function ThemeThumb(ByVal src As System.Drawing.Image) As System.Drawing.Image
+        Dim thumb As System.Drawing.Image = src.GetThumbnailImage(109, 90, Nothing, System.IntPtr.Zero)
+        src.Dispose()
+        Return thumb
+    End Function
 
     Private Sub btn_WallPaper_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_WallPaper_Add.Click
         OpenFileDialog1.FileName = ""
@@ -410,11 +420,14 @@ Partial Public Class NormeBexHome
         FolderBrowserDialog1.Description = "RT seven lite"
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim itm As New ListViewItem(FolderBrowserDialog1.SelectedPath)
-            Dim style As New DriveInfo(FolderBrowserDialog1.SelectedPath)
             lv_WallPaper.Items.Add(itm)
-            ' This column gets the total size in bytes of the drive holding the chosen folder, not
-            ' a size in MB as for the file rows.
-            itm.SubItems.Add(style.TotalSize.ToString)
+            Try
+                Dim style As New DriveInfo(FolderBrowserDialog1.SelectedPath)
+                ' This column gets the total size in bytes of the drive holding the chosen folder, not
+                ' a size in MB as for the file rows. A network share has no drive, so it gets no size.
+                itm.SubItems.Add(style.TotalSize.ToString)
+            Catch ex As ArgumentException
+            End Try
         End If
     End Sub
 
@@ -445,8 +458,12 @@ Partial Public Class NormeBexHome
                 If File.Exists(lvi.SubItems(0).Text.Replace("(Already installed)", "").Trim) Then
                     Img = System.Drawing.Image.FromFile(lvi.SubItems(0).Text.Replace("(Already installed)", "").Trim)
                     If Not Img Is Nothing Then
+                        Dim fullImg As System.Drawing.Image = Img
+                        Dim oldImg As System.Drawing.Image = picb_WallPaper.Image
                         Img = Img.GetThumbnailImage(102, 90, Nothing, System.IntPtr.Zero)
+                        fullImg.Dispose()
                         picb_WallPaper.Image = Img
+                        If oldImg IsNot Nothing Then oldImg.Dispose()
                         picb_WallPaper.BringToFront()
                         picb_WallPaper.Visible = True
                         ' The preview sits 20 pixels right of and below the cursor, in form
