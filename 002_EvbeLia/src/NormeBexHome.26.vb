@@ -50,6 +50,10 @@ Partial Public Class NormeBexHome
                 txt_General_Split2.SelectionStart = 0
                 txt_General_Split2.SelectionLength = txt_General_Split2.Text.Length
                 txt_General_Split6.Visible = False
+                If Not Asc(e.KeyChar) = 22 Then
+                    txt_General_Split2.SelectedText = e.KeyChar.ToString()
+                    e.Handled = True
+                End If
             End If
         Else
             e.Handled = True
@@ -93,6 +97,10 @@ Partial Public Class NormeBexHome
                 txt_General_Split3.Focus()
                 txt_General_Split3.SelectionStart = 0
                 txt_General_Split3.SelectionLength = txt_General_Split3.Text.Length
+                If Not Asc(e.KeyChar) = 22 Then
+                    txt_General_Split3.SelectedText = e.KeyChar.ToString()
+                    e.Handled = True
+                End If
             End If
         Else
             e.Handled = True
@@ -106,6 +114,10 @@ Partial Public Class NormeBexHome
                 txt_General_Split4.Focus()
                 txt_General_Split4.SelectionStart = 0
                 txt_General_Split4.SelectionLength = txt_General_Split4.Text.Length
+                If Not Asc(e.KeyChar) = 22 Then
+                    txt_General_Split4.SelectedText = e.KeyChar.ToString()
+                    e.Handled = True
+                End If
             End If
         Else
             e.Handled = True
@@ -119,6 +131,10 @@ Partial Public Class NormeBexHome
                 txt_General_Split5.Focus()
                 txt_General_Split5.SelectionStart = 0
                 txt_General_Split5.SelectionLength = txt_General_Split5.Text.Length
+                If Not Asc(e.KeyChar) = 22 Then
+                    txt_General_Split5.SelectedText = e.KeyChar.ToString()
+                    e.Handled = True
+                End If
             End If
         Else
             e.Handled = True
