@@ -404,10 +404,11 @@ Partial Public Class NormeBexHome
     Private Sub setRichtextbox_value(ByRef rtxt As RichTextBox)
         Dim myAssembly As System.Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
         Dim ssss As String = "EvbeLia." & CultureInfo.CurrentCulture.Name.Trim & ".rtf"
-        Dim myStream As IO.Stream = myAssembly.GetManifestResourceStream("EvbeLia." & CultureInfo.CurrentCulture.Name.Trim & ".rtf")
-        If myStream IsNot Nothing Then
-            rtxt.LoadFile(myStream, RichTextBoxStreamType.RichText)
-        End If
+        Using myStream As IO.Stream = myAssembly.GetManifestResourceStream("EvbeLia." & CultureInfo.CurrentCulture.Name.Trim & ".rtf")
+            If myStream IsNot Nothing Then
+                rtxt.LoadFile(myStream, RichTextBoxStreamType.RichText)
+            End If
+        End Using
     End Sub
 
     Private Sub cbo_home_lang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_home_lang.SelectedIndexChanged
@@ -467,10 +468,11 @@ Partial Public Class NormeBexHome
         Dim myAssembly As System.Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
         ' The contact page is one fixed resource, the same for every language. It is not chosen by
         ' culture.
-        Dim myStream As IO.Stream = myAssembly.GetManifestResourceStream("EvbeLia.About.rtf")
-        If myStream IsNot Nothing Then
-            rtxt_about_details.LoadFile(myStream, RichTextBoxStreamType.RichText)
-        End If
+        Using myStream As IO.Stream = myAssembly.GetManifestResourceStream("EvbeLia.About.rtf")
+            If myStream IsNot Nothing Then
+                rtxt_about_details.LoadFile(myStream, RichTextBoxStreamType.RichText)
+            End If
+        End Using
     End Sub
 
     ''' <summary>
