@@ -23,9 +23,13 @@ Partial Public Class NormeBexHome
                         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex\Microsoft\Windows\CurrentVersion\Explorer\ControlPanel\NameSpace")
                         ' DeleteSubKeyTree throws ArgumentException when the subkey is absent, so
                         ' an entry already missing from the image is passed over.
-                        registrykey1.DeleteSubKeyTree(ht_Explorer_View("S_" & fxItem.SubItems(0).Text))
+                        Try
+                            registrykey1.DeleteSubKeyTree(ht_Explorer_View("S_" & fxItem.SubItems(0).Text))
+                        Catch ex2 As ArgumentException
+                        End Try
                         ' A 64-bit image gets the same change in its 32-bit (wow6432node) view.
                         If image_is_64 Then
+                            registrykey1.Close()
                             registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex\wow6432node\Microsoft\Windows\CurrentVersion\Explorer\ControlPanel\NameSpace")
                             registrykey1.DeleteSubKeyTree(ht_Explorer_View("S_" & fxItem.SubItems(0).Text))
                         End If
@@ -64,6 +68,7 @@ Partial Public Class NormeBexHome
                         registrykey1.Close()
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                     If registrykey1 IsNot Nothing Then
                         registrykey1.Close()
