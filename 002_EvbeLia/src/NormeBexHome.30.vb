@@ -1081,11 +1081,12 @@ Partial Public Class NormeBexHome
 
         Catch ex As Exception
 
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
 
             ' An exception between a CreateSubKey and its Close ends the whole pass. Entries after
-            ' the failing one are not written, and no error is reported. This Close releases the
+            ' the failing one are not written, and the error is reported. This Close releases the
             ' key left open in that case. After a normal run, it closes an already closed key
             ' again, which does nothing.
             If registrykey1 IsNot Nothing Then

@@ -50,6 +50,7 @@ Partial Public Class NormeBexHome
                 setTweakValue(New String() {"NormeBex"}, "Policies\Microsoft\Windows Defender", "DisableAntiSpyware", 1 - CInt(val), RegistryValueKind.DWord)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not registrykey1 Is Nothing Then registrykey1.Close()
         End Try
@@ -108,6 +109,7 @@ Partial Public Class NormeBexHome
                 setTweakValue(users, "Software\Microsoft\Notepad", "iPointSize", CInt(NotePad_Font.txt_Notepad_size.Text) * 10, RegistryValueKind.DWord)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not registrykey1 Is Nothing Then registrykey1.Close()
         End Try
@@ -146,6 +148,7 @@ Partial Public Class NormeBexHome
             ' Hardware rendering for WPF (Avalon) effects.
             If getVisualVal(getChangedTweak(lv_VisualEffects, "Avalon effects")) = 1 Then setTweakValue(users, "Software\Microsoft\Avalon.Graphics", "DisableHWAcceleration", 0, RegistryValueKind.DWord)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not registrykey1 Is Nothing Then registrykey1.Close()
         End Try
