@@ -17,7 +17,7 @@ Partial Public Class NormeBexHome
     ''' differs from the one it was loaded with.
     ''' </summary>
     Private Sub Add_reg_InternetExplorer()
-        ' Any exception ends the method silently. Options written before the failure stay written,
+        ' Any exception ends the method and is reported. Options written before the failure stay written,
         ' and every option after it is skipped, so a failure near the top can leave most of this
         ' list unapplied.
         Try
@@ -215,12 +215,12 @@ Partial Public Class NormeBexHome
                 End If
             End If
 
-            ' Unlike the on/off rows around it, "Enable" here stores 0, and any other text stores
-            ' 1.
+            ' "Enable" here stores 1, which turns update checking off, and any other text stores
+            ' 0.
             If lv_InternetExplorer.FindItemWithText("No Update Checking") IsNot Nothing Then
                 If lv_InternetExplorer.FindItemWithText("No Update Checking").SubItems(1).Text.Trim <> lv_InternetExplorer.FindItemWithText("No Update Checking").SubItems(1).Tag Then
                     registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Internet Explorer\Main")
-                    registrykey1.SetValue("NoUpdateCheck", IIf(lv_InternetExplorer.FindItemWithText("No Update Checking").SubItems(1).Text.Trim = "Enable", 0, 1), RegistryValueKind.DWord)
+                    registrykey1.SetValue("NoUpdateCheck", IIf(lv_InternetExplorer.FindItemWithText("No Update Checking").SubItems(1).Text.Trim = "Enable", 1, 0), RegistryValueKind.DWord)
                     registrykey1.Close()
                 End If
             End If
@@ -246,9 +246,9 @@ Partial Public Class NormeBexHome
                 If lv_InternetExplorer.FindItemWithText("Save Session History and Exit").SubItems(1).Text.Trim <> lv_InternetExplorer.FindItemWithText("Save Session History and Exit").SubItems(1).Tag Then
 
                     registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Internet Explorer\Main")
-                    ' This row stores "no" for "Enable" and "yes" for anything else, so its
-                    ' strings run opposite to the neighbouring flags.
-                    registrykey1.SetValue("Save_Session_History_On_Exit", IIf(lv_InternetExplorer.FindItemWithText("Save Session History and Exit").SubItems(1).Text.Trim = "Enable", "no", "yes"), RegistryValueKind.String)
+                    ' This row stores "yes" for "Enable" and "no" for anything else, like the
+                    ' neighbouring flags.
+                    registrykey1.SetValue("Save_Session_History_On_Exit", IIf(lv_InternetExplorer.FindItemWithText("Save Session History and Exit").SubItems(1).Text.Trim = "Enable", "yes", "no"), RegistryValueKind.String)
                     registrykey1.Close()
 
                 End If
@@ -257,9 +257,9 @@ Partial Public Class NormeBexHome
             If lv_InternetExplorer.FindItemWithText("Search Box") IsNot Nothing Then
                 If lv_InternetExplorer.FindItemWithText("Search Box").SubItems(1).Text.Trim <> lv_InternetExplorer.FindItemWithText("Search Box").SubItems(1).Tag Then
                     ' This block writes to NormeBex alone, under the policies path. "Enable"
-                    ' stores NoSearchBox = 1.
+                    ' stores NoSearchBox = 0.
                     registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex\Software\policies\Microsoft\Internet Explorer\infodelivery\Restrictions")
-                    registrykey1.SetValue("NoSearchBox", IIf(lv_InternetExplorer.FindItemWithText("Search Box").SubItems(1).Text.Trim = "Enable", 1, 0), RegistryValueKind.DWord)
+                    registrykey1.SetValue("NoSearchBox", IIf(lv_InternetExplorer.FindItemWithText("Search Box").SubItems(1).Text.Trim = "Enable", 0, 1), RegistryValueKind.DWord)
                     registrykey1.Close()
                 End If
             End If
@@ -289,9 +289,9 @@ Partial Public Class NormeBexHome
             If lv_InternetExplorer.FindItemWithText("Script Debugger") IsNot Nothing Then
                 If lv_InternetExplorer.FindItemWithText("Script Debugger").SubItems(1).Text.Trim <> lv_InternetExplorer.FindItemWithText("Script Debugger").SubItems(1).Tag Then
                     registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Internet Explorer\Main")
-                    ' The value name is "Disable Script Debugger", and "Enable" stores "yes" in
+                    ' The value name is "Disable Script Debugger", and "Enable" stores "no" in
                     ' it.
-                    registrykey1.SetValue("Disable Script Debugger", IIf(lv_InternetExplorer.FindItemWithText("Script Debugger").SubItems(1).Text.Trim = "Enable", "yes", "no"), RegistryValueKind.String)
+                    registrykey1.SetValue("Disable Script Debugger", IIf(lv_InternetExplorer.FindItemWithText("Script Debugger").SubItems(1).Text.Trim = "Enable", "no", "yes"), RegistryValueKind.String)
                     registrykey1.Close()
                 End If
             End If
@@ -402,6 +402,7 @@ Partial Public Class NormeBexHome
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' registrykey1 is a form field shared by every step. This closes a key that was left
             ' open when SetValue threw between CreateSubKey and Close. On the normal path the key
