@@ -149,7 +149,7 @@ Partial Public Class NormeBexHome
 
         Dim ex As Exception
         Dim strLogo() As String
-        ' Any error copying runonce.bat is ignored, and the OEM details below are still written.
+        ' An error copying runonce.bat is reported, and the OEM details below are still written.
         Try
             If System.IO.File.Exists(txt_custombat_browse.Text.Trim()) Then
                 Filex.Exists(temp + "RT_Mount\Windows\setup\scripts\runonce.bat")
@@ -159,6 +159,7 @@ Partial Public Class NormeBexHome
                 System.IO.File.Copy(txt_custombat_browse.Text.Trim(), (temp + "RT_Mount\Windows\setup\scripts\runonce.bat"), True)
             End If
         Catch ex
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex\Microsoft\Windows\CurrentVersion\OEMInformation")
