@@ -112,6 +112,7 @@ Partial Public Class NormeBexHome
                             lbl_ISO_Timing.Text = rm.GetString("Please wait until the current proccess is finished!")
                         End If
                     Loop While procinfo.WaitForExit(100) = False
+                    If procinfo.ExitCode <> 0 Then Throw New Exception("oscdimg exited with code " & procinfo.ExitCode.ToString)
                     lbl_ISO_des.Text = rm.GetString("Completed.")
                     msg = "Image is successfully created"
                     lbl_ISO_Timing.Text = ""
@@ -127,6 +128,7 @@ Partial Public Class NormeBexHome
                     btn_iso_Option.Enabled = True
                     txt_iso_VolumeName.Enabled = True
                 End Try
+                txt_iso_VolumeName.Enabled = True
                 btn_iso_Option.Enabled = True
                 btn_iso_finish.Enabled = True
                 cbo_iso_Browse.Enabled = True
@@ -176,6 +178,7 @@ Partial Public Class NormeBexHome
                 chk_ISO_oc.Enabled = True
                 Exit Sub
             End If
+            Dim imageFailed As Boolean = False
             Try
                 txt_iso_VolumeName.Enabled = False
                 cbo_ISO_Device.Enabled = False
@@ -224,6 +227,7 @@ Partial Public Class NormeBexHome
                         lbl_ISO_Timing.Text = rm.GetString("Please wait until the current proccess is finished!")
                     End If
                 Loop While procinfo.WaitForExit(100) = False
+                If procinfo.ExitCode <> 0 Then Throw New Exception("oscdimg exited with code " & procinfo.ExitCode.ToString)
                 lbl_ISO_des.Text = rm.GetString("Completed.")
                 lbl_ISO_Timing.Text = ""
                 completeProgress(pb_iso_burn, lbl_ISO_Percentage)
@@ -236,20 +240,23 @@ Partial Public Class NormeBexHome
                 MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 cbo_iso_Browse.Enabled = True
                 btn_iso_Option.Enabled = True
+                imageFailed = True
             End Try
 
             ' The burn routine reports back through daemon_process. It is cleared first so that a
             ' True left over from an earlier run cannot end the wait at once. The first loop waits
             ' until the routine sets any value, and the second waits until that value is True.
-            daemon_process = Nothing
-            Write_CD_DVD()
-            Do
-                Application.DoEvents()
-            Loop While daemon_process Is Nothing
-            Do
-                Application.DoEvents()
-            Loop While daemon_process = False
-            daemon_process = Nothing
+            If Not imageFailed Then
+                daemon_process = Nothing
+                Write_CD_DVD()
+                Do
+                    Application.DoEvents()
+                Loop While daemon_process Is Nothing
+                Do
+                    Application.DoEvents()
+                Loop While daemon_process = False
+                daemon_process = Nothing
+            End If
 
             cbo_ISO_Device.Enabled = True
             cbo_ISO_Speed.Enabled = True
@@ -349,6 +356,7 @@ Partial Public Class NormeBexHome
             cbo_ISO_Device.Enabled = True
             cbo_ISO_Speed.Enabled = True
             chk_ISO_Quick.Enabled = True
+            chk_ISO_Eject.Enabled = True
             btn_iso_Option.Enabled = True
             btn_iso_finish.Enabled = True
             cbo_iso_Browse.Enabled = True
@@ -498,6 +506,7 @@ Partial Public Class NormeBexHome
                 End If
                 pb_iso_burn.Value = 0
             End If
+            NumericUpDown1.Enabled = True
             btn_iso_Option.Enabled = True
             btn_iso_finish.Enabled = True
             cbo_iso_Browse.Enabled = True
@@ -598,8 +607,10 @@ Partial Public Class NormeBexHome
                 lbl_ISO_Percentage.Visible = False
                 lbl_ISO_Timing.Visible = False
                 sw_ProgressBar.Stop()
+                Dim formatExitCode As Integer = procinfo.ExitCode
                 Try
                     'Creating Bootable USB
+                    If formatExitCode <> 0 Then Throw New Exception("Format exited with code " & formatExitCode.ToString)
                     procinfo = New Process
                     increment = 1
                     With procinfo.StartInfo
@@ -617,13 +628,18 @@ Partial Public Class NormeBexHome
                     Do
                         Application.DoEvents()
                     Loop While procinfo.WaitForExit(100) = False
+                    If procinfo.ExitCode <> 0 Then Throw New Exception("bootsect exited with code " & procinfo.ExitCode.ToString)
                     ' The prepared install tree is copied onto the USB drive only after its boot
                     ' code has been written.
                     Robocopy(OSFolder, cbo_ISO_USB.SelectedItem.ToString.Substring(0, 2), True)
+                    ' Robocopy exit codes of 8 and above mean at least one copy failed.
+                    If procinfo.ExitCode >= 8 Then Throw New Exception("robocopy exited with code " & procinfo.ExitCode.ToString)
 
                     msg = "USB bootable operation completed successfully"
                 Catch ex As Win32Exception
                     MessageBox.Show(rm.GetString("64-bit windows cannot be supported on 32-bit host"), Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
                 cbo_ISO_USB.Enabled = True
             End If
