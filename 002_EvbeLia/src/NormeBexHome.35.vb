@@ -106,12 +106,15 @@ Partial Public Class NormeBexHome
                         lbl_ISO_Timing.Text = "Remaining Time " & (60 - sw_ProgressBar.Elapsed.Seconds).ToString & " Seconds..."
                     End If
                 Else
-                    lbl_log_timing.Text = rm.GetString("Please wait until the current proccess is finished!")
+                    lbl_ISO_Timing.Text = rm.GetString("Please wait until the current proccess is finished!")
                     pb_iso_burn.Value = 100
                     lbl_ISO_Percentage.Text = pb_iso_burn.Value.ToString & "%"
                 End If
             Loop While Not procinfo.WaitForExit(100)
             Me.sw_ProgressBar.Stop()
+            If procinfo.ExitCode <> 0 Then
+                Throw New Exception("oscdimg exited with code " & procinfo.ExitCode.ToString)
+            End If
             Me.lbl_ISO_des.Text = rm.GetString("Completed .")
             Me.lbl_ISO_Timing.Text = ""
             Me.completeProgress(pb_iso_burn, lbl_ISO_Percentage)
@@ -376,10 +379,14 @@ Partial Public Class NormeBexHome
                                 chk_ISO_Quick.Checked = True
                                 EraseRW()
                                 ' Waits on the UI thread until the erase path sets daemon_process,
-                                ' then falls through to the capacity check.
+                                ' then falls through to the capacity check unless the erase failed.
                                 Do
                                     Application.DoEvents()
                                 Loop While daemon_process Is Nothing
+                                If Not disc_formatdata.MediaHeuristicallyBlank Then
+                                    daemon_process = True
+                                    Exit Sub
+                                End If
                             Else
                                 MessageBox.Show(rm.GetString("You should format this RW disk before making it as bootable"), Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 daemon_process = True
