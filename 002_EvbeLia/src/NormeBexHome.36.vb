@@ -82,13 +82,14 @@ Partial Public Class NormeBexHome
                                 ' prefix removed (for example "DVDPLUSRW") is what marks DVD
                                 ' media.
                                 If txt_ISO_Media.Text.ToUpper.Contains("DVD") Then
-                                    ' The same raw value is labelled by media family. For example,
-                                    ' 5540 on DVD media shows "4X", and 1200 on CD media shows
-                                    ' "8X". CInt rounds halves to even, so close speeds can share
-                                    ' a label.
-                                    cbo_ISO_Speed.Items.Add(CInt(wsd.WriteSpeed / 1385).ToString & "X")
+                                    ' The same raw value is labelled by media family. The raw
+                                    ' value is sectors per second, and each sector is 2 KB. For
+                                    ' example, 5540 on DVD media shows "8X", and 1200 on CD media
+                                    ' shows "16X". CInt rounds halves to even, so close speeds can
+                                    ' share a label.
+                                    cbo_ISO_Speed.Items.Add(CInt(wsd.WriteSpeed * 2 / 1385).ToString & "X")
                                 Else
-                                    cbo_ISO_Speed.Items.Add(CInt(wsd.WriteSpeed / 150).ToString & "X")
+                                    cbo_ISO_Speed.Items.Add(CInt(wsd.WriteSpeed * 2 / 150).ToString & "X")
                                 End If
                                 imapi_speed(i) = wsd.WriteSpeed
                                 i += 1
@@ -235,7 +236,6 @@ Partial Public Class NormeBexHome
             Dim burn As New FileImage.BurnHelper(Me.bgw_Imapi2_Erase)
             disc_Recorder = New IMAPI2.Interop.MsftDiscRecorder2Class
             disc_Recorder = CType(e.Argument(0), IMAPI2.Interop.MsftDiscRecorder2)
-            cbo_iso_Browse.Enabled = False
             ' Arguments 1 and 2 are converted with Convert.ToBoolean, so any value that converts
             ' is accepted.
             burn.FormatMedia(disc_Recorder.ActiveDiscRecorder, "RT_7", Convert.ToBoolean(e.Argument(1)), Convert.ToBoolean(e.Argument(2)))
@@ -263,8 +263,8 @@ Partial Public Class NormeBexHome
             pb_iso_burn.Value = CInt(percent * 100 / block)
             Dim available As Integer = block - percent
             ' With available = 3725, this shows 1:2:5. The "##" format prints nothing for a part
-            ' below 1, such as 0.03 hours.
-            lbl_ISO_Timing.Text = String.Format("Formatted {0}% time left: {1:##}:{2:##}:{3:##}", pb_iso_burn.Value, (available / 3600), (available / 60 Mod 60), available Mod 60)
+            ' of zero, such as zero hours.
+            lbl_ISO_Timing.Text = String.Format("Formatted {0}% time left: {1:##}:{2:##}:{3:##}", pb_iso_burn.Value, (available \ 3600), (available \ 60 Mod 60), available Mod 60)
         Catch ex As Exception
 
         End Try

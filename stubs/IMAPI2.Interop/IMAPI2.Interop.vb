@@ -174,12 +174,12 @@ Namespace Global.IMAPI2.Interop
             End Get
         End Property
 
-        ' Sectors per second: 1X is 150 on CD, 2195 on BD and 1385 on DVD.
+        ' Sectors per second: 1X is 75 on CD, 2195 on BD and 680 on DVD.
         Public ReadOnly Property SupportedWriteSpeedDescriptors As Object()
             Get
                 Dim type As String = CurrentPhysicalMediaType.ToString.Replace("IMAPI_MEDIA_TYPE_", "")
                 Dim times As Integer() = If(type.StartsWith("CD"), New Integer() {48, 24, 16}, New Integer() {16, 8, 4})
-                Dim oneX As Integer = If(type.StartsWith("CD"), 150, If(type.StartsWith("BD"), 2195, 1385))
+                Dim oneX As Integer = If(type.StartsWith("CD"), 75, If(type.StartsWith("BD"), 2195, 680))
                 Return Array.ConvertAll(times, Function(t) CObj(New Speed(t * oneX)))
             End Get
         End Property
