@@ -89,12 +89,13 @@ Partial Public Class NormeBexHome
                             Dim sr2 As FileStream = New FileStream(rmit.Replace("(Already installed)", "").Trim, FileMode.Open, FileAccess.Read)
                             Dim sw2 As StreamReader = New StreamReader(sr2)
                             Dim line2 As String = sw2.ReadLine
+                            Try
                             Do
                                 ' Only the line straight after [VisualStyles] is tested for PATH.
                                 ' If no such pair is found, the item stays as loaded.
-                                If line2.ToLower.Contains("[visualstyles]") Then
+                                If line2 IsNot Nothing AndAlso line2.ToLower.Contains("[visualstyles]") Then
                                     line2 = sw2.ReadLine
-                                    If line2.ToUpper.Contains("PATH") Then
+                                    If line2 IsNot Nothing AndAlso line2.ToUpper.Contains("PATH") Then
                                         ' The folder name is the second-last segment of the path
                                         ' value. For
                                         ' "Path=%ResourceDir%\Themes\Aero\Aero.msstyles" this is
@@ -126,6 +127,9 @@ Partial Public Class NormeBexHome
                                 End If
                                 line2 = sw2.ReadLine
                             Loop While Not line2 Is Nothing
+                            Finally
+                                sw2.Close()
+                            End Try
                         Else
                             it.Remove()
                         End If
@@ -194,13 +198,14 @@ Partial Public Class NormeBexHome
                     txt_General_SupportsPhone.Text = line.Split("=")(1).Trim
                 ElseIf line.ToLower.Contains("support url=") Then
                     txt_General_SupportURL.Text = line.Split("=")(1).Trim
-                ElseIf line.ToLower.Contains("logo=") Then
+                ElseIf line.ToLower.Contains("logo=") AndAlso Not line.ToLower.Contains("post installer logo=") Then
                     ' The logo is loaded only while the file still exists. The thumbnail is
                     ' stretched to exactly 102 by 90 pixels, whatever the source aspect ratio.
                     If File.Exists(line.Split("=")(1).Trim) Then
                         pic_general_Logo.Tag = line.Split("=")(1).Trim
                         Dim sTemp As Image = Image.FromFile(pic_general_Logo.Tag)
                         pic_general_Logo.Image = sTemp.GetThumbnailImage(102, 90, Nothing, IntPtr.Zero)
+                        sTemp.Dispose()
                     End If
                 ElseIf line.ToLower.Contains("model=") Then
                     txt_General_Model.Text = line.Split("=")(1).Trim
@@ -316,6 +321,7 @@ Partial Public Class NormeBexHome
                             Dim sTemp As Image = Image.FromFile(line.Split("=")(1).Replace("(Already installed)", "").Trim)
                             ' The preview is stretched to exactly 400 by 300 pixels.
                             picb_LogonScreen.Image = sTemp.GetThumbnailImage(400, 300, Nothing, IntPtr.Zero)
+                            sTemp.Dispose()
 
                         End If
                     Catch ex As Exception
@@ -355,13 +361,13 @@ Partial Public Class NormeBexHome
                         cbo_Wallpaper_position.SelectedItem = line.Split("=")(1).Trim
                     End If
 
-                ElseIf line.ToLower.Contains("Post Installer Logo=") Then
+                ElseIf line.ToLower.Contains("post installer logo=") Then
                     Try
                         If File.Exists(line.Split("=")(1).Trim) Then
                             pic_App_inst.Tag = line.Split("=")(1).Trim
-                            Dim rg As Image = Image.FromFile(line)
-                            rg = rg.GetThumbnailImage(545, 85, Nothing, IntPtr.Zero)
-                            pic_App_inst.Image = rg
+                            Dim rg As Image = Image.FromFile(line.Split("=")(1).Trim)
+                            pic_App_inst.Image = rg.GetThumbnailImage(545, 85, Nothing, IntPtr.Zero)
+                            rg.Dispose()
                         End If
                     Catch ex As Exception
                     End Try
@@ -453,6 +459,7 @@ Partial Public Class NormeBexHome
                             ' This Try lets a file that exists but is not a readable image skip
                             ' only its thumbnail.
                             pic_more_bmp.Image = sTemp.GetThumbnailImage(104, 90, Nothing, IntPtr.Zero)
+                            sTemp.Dispose()
                         Catch ex As Exception
                         End Try
                     End If
