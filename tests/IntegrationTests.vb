@@ -40,6 +40,10 @@ Public Class IntegrationTests
         f.rm = New Resources.ResourceManager("EvbeLia.resource", GetType(EvbeLia.NormeBexHome).Assembly)
         ' The tools archive into %APPDATA%\Tools, as the program's start does.
         [Call](f, "readSWFfile")
+        ' The choices the start selects in the combo boxes, which the preset that a commit writes reads.
+        For Each combo In {"cbo_Security_AntiSpyware", "cbo_Security_UAC", "cbo_Security_WindowsFirewall", "cbo_ControlPanel_View", "cbo_OOBE_NL", "cbo_OOBE_PYPC", "cbo_services_preset", "cbo_Wallpaper_position"}
+            Ctl(f, combo).SelectedIndex = 0
+        Next
         AddHandler Application.Idle, AddressOf CloseMessageBoxes
         Return f
     End Function

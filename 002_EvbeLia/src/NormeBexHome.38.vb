@@ -13,8 +13,8 @@ Partial Public Class NormeBexHome
 
     ''' <summary>
     ''' Writes every chosen option to the preset file ff as bracketed section headers followed by
-    ''' key=value lines. Any exception is swallowed, so a failed save leaves a partial file behind
-    ''' with no error shown.
+    ''' key=value lines. Any exception is caught and its message shown; a failed save still leaves
+    ''' a partial file behind.
     ''' </summary>
     Private Sub writeLogINF(ByVal ff As String)
         ' The Preset folder under the startup path is always created, whatever path ff names. The
@@ -39,8 +39,8 @@ Partial Public Class NormeBexHome
             objStreamWriter.WriteLine("[Microsoft .NET FrameWork= 3.5]")
             objStreamWriter.WriteLine("[" & SplashScreen1.Version.Text & "]")
             ' SelectedItem is read with no guard here and in the other unguarded combo reads
-            ' below. If nothing is selected, the NullReferenceException is swallowed by the outer
-            ' Catch and the preset ends at the last line already written.
+            ' below. If nothing is selected, the NullReferenceException is caught by the outer
+            ' Catch, which shows the error, and the preset ends at the last line already written.
             objStreamWriter.WriteLine("Blackviper=" & cbo_services_preset.SelectedItem.ToString.Trim)
             objStreamWriter.WriteLine("[Update]")
             objStreamWriter.WriteLine(getListviewInof_to_inf(lv_NewUpdates, True))
@@ -164,9 +164,9 @@ Partial Public Class NormeBexHome
             objStreamWriter.WriteLine("Wallpaper position=" & cbo_Wallpaper_position.SelectedItem.ToString.Trim)
             objStreamWriter.WriteLine("[Themes]")
             objStreamWriter.WriteLine(getListviewInof_to_inf(lv_themes, True))
-            ' Only Items.Count is checked, so a list with items but no selection throws and ends
-            ' the write.
-            If cbo_Themes_Frame.Items.Count > 0 Then objStreamWriter.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
+            ' Items.Count and SelectedIndex are both checked, so an empty or unselected list leaves
+            ' the key out.
+            If cbo_Themes_Frame.Items.Count > 0 AndAlso cbo_Themes_Frame.SelectedIndex <> -1 Then objStreamWriter.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
             If btn_Themes_sd.Tag IsNot Nothing Then objStreamWriter.WriteLine("T_Set as default=" & btn_Themes_sd.Tag.ToString)
             objStreamWriter.WriteLine("[WallPaper]")
             objStreamWriter.WriteLine(getListviewInof_to_inf(lv_WallPaper, True))
@@ -266,6 +266,7 @@ Partial Public Class NormeBexHome
             If txt_HDD_label.Text.Trim <> "" Then objStreamWriter.WriteLine("VolumeLabel=" & txt_HDD_label.Text.Trim)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Closing the FileStream alone loses nothing, because AutoFlush has already emptied
             ' the writer's buffer after each line.
