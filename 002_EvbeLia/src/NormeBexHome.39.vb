@@ -165,9 +165,9 @@ Partial Public Class NormeBexHome
                 s.WriteLine("C_Set as default=" & btn_ScreenSaver_SAD.Tag.ToString)
             End If
             s.WriteLine("Wallpaper position=" & cbo_Wallpaper_position.SelectedItem.ToString.Trim)
-            ' Only the item count is checked here. If the list has items but none is selected,
-            ' this line throws and the save stops.
-            If cbo_Themes_Frame.Items.Count > 0 Then s.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
+            ' Both the item count and the selection are checked here, so the line is written only
+            ' when an item is selected.
+            If cbo_Themes_Frame.Items.Count > 0 Then If cbo_Themes_Frame.SelectedIndex <> -1 Then s.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
             If Not Me.btn_Themes_sd.Tag Is Nothing Then
                 s.WriteLine("T_Set as default=" & btn_Themes_sd.Tag.ToString)
             End If
