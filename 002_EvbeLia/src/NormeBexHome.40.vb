@@ -96,15 +96,16 @@ Partial Public Class NormeBexHome
                             If File.Exists(trimmedPath) Then
                                 fs = New FileStream(trimmedPath, FileMode.Open, FileAccess.Read)
                                 reader = New StreamReader(fs)
+                                Try
                                 line1 = reader.ReadLine
                                 Do
 
-                                    If line1.ToLower.Contains("[visualstyles]") Then
+                                    If line1 IsNot Nothing AndAlso line1.ToLower.Contains("[visualstyles]") Then
                                         line1 = reader.ReadLine
                                         ' Only the line directly after [VisualStyles] is checked
                                         ' for PATH. If that line has no PATH, the scan goes on to
                                         ' later lines.
-                                        If line1.ToUpper.Contains("PATH") Then
+                                        If line1 IsNot Nothing AndAlso line1.ToUpper.Contains("PATH") Then
                                             themexp = line1.Split("\")
                                             dir = ""
                                             ' A PATH value with no backslash gives index -1. That
@@ -141,6 +142,10 @@ Partial Public Class NormeBexHome
                                     line1 = reader.ReadLine
 
                                 Loop Until line1 Is Nothing
+                                Finally
+                                    reader.Close()
+                                    fs.Close()
+                                End Try
                             Else
                                 ' Theme entries whose file is missing are removed from the list.
                                 item.Remove()
@@ -214,6 +219,7 @@ Partial Public Class NormeBexHome
                             ' The preview is scaled to a fixed 102 by 90 thumbnail whatever the
                             ' logo's proportions.
                             pic_general_Logo.Image = bg1.GetThumbnailImage(102, 90, Nothing, IntPtr.Zero)
+                            bg1.Dispose()
                         End If
                     ElseIf input.ToLower.Contains("model=") Then
                         txt_General_Model.Text = input.Split("=")(1).Trim
@@ -321,6 +327,7 @@ Partial Public Class NormeBexHome
                             bg1 = Image.FromFile(input.Split("=")(1).Trim)
                             ' The preview is scaled to a fixed 400 by 300 thumbnail.
                             picb_LogonScreen.Image = bg1.GetThumbnailImage(400, 300, Nothing, IntPtr.Zero)
+                            bg1.Dispose()
                         End If
 #End Region
 
@@ -502,6 +509,7 @@ Partial Public Class NormeBexHome
 
                                 bg1 = Image.FromFile(txt_more_bmp.Text.Trim)
                                 pic_more_bmp.Image = bg1.GetThumbnailImage(104, 90, Nothing, IntPtr.Zero)
+                                bg1.Dispose()
                             Catch ex As Exception
 
                             End Try
