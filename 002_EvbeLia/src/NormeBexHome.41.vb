@@ -123,7 +123,7 @@ Partial Public Class NormeBexHome
     Private Function setTreeView_from_inf(ByRef stream_temp As StreamReader, ByRef tv As TreeView)
         Dim st As String = stream_temp.ReadLine
         ismounted = False
-        While st.Trim <> "" And Not (st.Contains("[") And st.Contains("]"))
+        While st IsNot Nothing AndAlso st.Trim <> "" AndAlso Not (st.Contains("[") And st.Contains("]"))
             ' A line with an extra "=" splits into more than two parts and is skipped.
             Dim x() As String = st.Split("=")
             If x.Length = 2 Then
@@ -155,7 +155,7 @@ Partial Public Class NormeBexHome
         Dim st As String = stream_temp.ReadLine
         If isfull Then
             lv.Items.Clear()
-            While st.Trim <> "" And Not (st.Contains("[") And st.Contains("]"))
+            While st IsNot Nothing AndAlso st.Trim <> "" AndAlso Not (st.Contains("[") And st.Contains("]"))
                 Dim x() As String = st.Split("=")
                 If x.Length = 2 Then
                     If lv.Name.ToLower.Trim <> lv_Application.Name.ToLower.Trim Then
@@ -195,7 +195,7 @@ Partial Public Class NormeBexHome
             End While
         Else
             If lv.Name.ToLower.Trim = lv_mediasounds.Name.ToLower.Trim Then
-                While st.Trim <> "" And Not (st.Contains("[") And st.Contains("]"))
+                While st IsNot Nothing AndAlso st.Trim <> "" AndAlso Not (st.Contains("[") And st.Contains("]"))
                     Dim x() As String = st.Split("=")
                     If x.Length = 3 Then
                         If System.IO.File.Exists(x(2).ToLower.Replace("(already installed)", "")) Then
@@ -208,7 +208,7 @@ Partial Public Class NormeBexHome
                     st = stream_temp.ReadLine
                 End While
             Else
-                While st.Trim <> "" And Not (st.Contains("[") And st.Contains("]"))
+                While st IsNot Nothing AndAlso st.Trim <> "" AndAlso Not (st.Contains("[") And st.Contains("]"))
                     Dim x() As String = st.Split("=")
                     If x.Length = 2 Then
                         If Not lv.FindItemWithText(x(0)) Is Nothing Then
@@ -286,7 +286,7 @@ Partial Public Class NormeBexHome
     End Sub
     ''' <summary>
     ''' MountDir is built by plain concatenation, so temp must end with "\". Path.GetTempPath always
-    ''' does, but typed text is taken as-is.
+    ''' does, and typed text gets one appended when missing.
     ''' </summary>
     Private Sub chk_home_changetemp_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_home_changetemp.CheckedChanged
         If chk_home_changetemp.Checked Then
@@ -296,6 +296,7 @@ Partial Public Class NormeBexHome
                 temp = Path.GetTempPath()
             Else
                 temp = txt_home_changetemp.Text.Trim()
+                If Not temp.EndsWith(Path.DirectorySeparatorChar) Then temp += Path.DirectorySeparatorChar
             End If
             MountDir = temp + "RT_Mount"
         Else
@@ -328,9 +329,9 @@ Partial Public Class NormeBexHome
             For Each x As String In IO.Directory.GetFiles(temp + "RT_Backup", "*.*")
                 Dim dirinfo() As String = x.Split("\")
                 Try
-                    ' The extension test uses the second dot-separated part, so "a.b.ttf" is read
-                    ' as "b". A name with no dot throws and is skipped by the Catch.
-                    If dirinfo(dirinfo.Length - 1).Split(".")(1).ToLower.Trim = "ttf" Or dirinfo(dirinfo.Length - 1).Split(".")(1).ToLower.Trim = "ttc" Then
+                    ' The extension test uses the text after the last dot, so "a.b.ttf" is read
+                    ' as "ttf". A name with no dot goes to System32.
+                    If IO.Path.GetExtension(x).ToLower.Trim = ".ttf" Or IO.Path.GetExtension(x).ToLower.Trim = ".ttc" Then
                         Filex.Exists(temp + "RT_Mount\windows\Fonts\" + dirinfo(dirinfo.Length - 1))
                         System.IO.File.Copy(x, temp + "RT_Mount\windows\Fonts\" + dirinfo(dirinfo.Length - 1), True)
                     Else
