@@ -50,6 +50,9 @@ Partial Public Class NormeBexHome
                                     File.Copy(temp & "RT_Mount\windows\system32\" & m_Image_defult & "\" & val & ".mui", temp & "RT_Backup\" & m_Image_defult & "\" & val & ".mui", True)
                                     If m_Image_defult.ToLower.Trim <> "en-us" Then
                                         If Filex.Exists(temp & "RT_Mount\windows\system32\en-US\" & val & ".mui") Then
+                                            If Not Directory.Exists(temp & "RT_Backup\en-US") Then
+                                                Directory.CreateDirectory(temp & "RT_Backup\en-US")
+                                            End If
                                             File.Copy(temp & "RT_Mount\windows\system32\en-US\" & val & ".mui", temp & "RT_Backup\en-US\" & val & ".mui", True)
                                         End If
                                     End If
@@ -85,6 +88,9 @@ Partial Public Class NormeBexHome
                                             File.Copy(temp & "RT_Mount\windows\syswow64\" & m_Image_defult & "\" & val & ".mui", temp & "RT_Backup\64\" & m_Image_defult & "\" & val & ".mui", True)
                                             If m_Image_defult.ToLower.Trim <> "en-us" Then
                                                 If Filex.Exists(temp & "RT_Mount\windows\syswow64\en-US\" & val & ".mui") Then
+                                                    If Not Directory.Exists(temp & "RT_Backup\64\en-US") Then
+                                                        Directory.CreateDirectory(temp & "RT_Backup\64\en-US")
+                                                    End If
                                                     File.Copy(temp & "RT_Mount\windows\syswow64\en-US\" & val & ".mui", temp & "RT_Backup\64\en-US\" & val & ".mui", True)
                                                 End If
                                             End If
@@ -291,6 +297,7 @@ Partial Public Class NormeBexHome
     Private Sub completeProgress(ByRef pb As ProgressBar, ByRef lbl As Label)
         If pb.Value < 100 Then
             pb.PerformStep()
+            lbl.Text = pb.Value.ToString & "%"
             If pb.Value = 100 Then Exit Sub
             Application.DoEvents()
             lbl.Text = pb.Value.ToString & "%"
@@ -328,9 +335,9 @@ Partial Public Class NormeBexHome
                 lbl_log_timing.Text = "Remaining Time " & 60 - sw_ProgressBar.Elapsed.Seconds & " Seconds..."
             End If
         Else
-            ' Once processtime has passed, the bar is set to progressValue - 1 alone, without
-            ' setProgressValue.
-            pb_log_Commit.Value = progressValue - 1
+            ' Once processtime has passed, the bar is set to setProgressValue plus progressValue,
+            ' capped at 99.
+            pb_log_Commit.Value = IIf((setProgressValue + progressValue < 100), setProgressValue + progressValue, 99)
         End If
 
     End Sub
