@@ -137,7 +137,9 @@ Partial Public Class NormeBexHome
 
             ' The thumbnail is made at the enlarged hover size, so the larger view is not
             ' upscaled.
-            pic = pic.GetThumbnailImage(545, 85, Nothing, Nothing)
+            Dim thumb As Drawing.Image = pic.GetThumbnailImage(545, 85, Nothing, Nothing)
+            pic.Dispose()
+            pic = thumb
 
             pic_App_inst.Image = pic
             pic_App_inst.Tag = OpenFileDialog1.FileName
@@ -407,7 +409,9 @@ Partial Public Class NormeBexHome
         OpenFileDialog1.Multiselect = False
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Tag is the logo path that Add_reg_UnAttented and MakeXML read at Commit.
-            pic_general_Logo.Image = Drawing.Image.FromFile(OpenFileDialog1.FileName).GetThumbnailImage(102, 90, Nothing, IntPtr.Zero)
+            Dim logo As Drawing.Image = Drawing.Image.FromFile(OpenFileDialog1.FileName)
+            pic_general_Logo.Image = logo.GetThumbnailImage(102, 90, Nothing, IntPtr.Zero)
+            logo.Dispose()
             pic_general_Logo.Tag = OpenFileDialog1.FileName
         End If
     End Sub
@@ -437,7 +441,8 @@ Partial Public Class NormeBexHome
 
         Public Overrides Function ToString() As String
             ' The combo shows the first volume path followed by vendor, product and revision.
-            Return String.Format("{0} ({1} {2} {3})", recorder.VolumePathNames(0), recorder.VendorId, recorder.ProductId, recorder.ProductRevision)
+            Dim paths As Object() = recorder.VolumePathNames
+            Return String.Format("{0} ({1} {2} {3})", If(paths IsNot Nothing AndAlso paths.Length > 0, paths(0), String.Empty), recorder.VendorId, recorder.ProductId, recorder.ProductRevision)
         End Function
     End Class
     Private Sub txt_more_temp_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txt_more_temp.Validating
@@ -477,6 +482,7 @@ Partial Public Class NormeBexHome
                 ' If the file is not a readable image, txt_more_bmp keeps its old value, so
                 ' MoreOptions does not copy it.
                 pic_more_bmp.Image = pic.GetThumbnailImage(104, 90, Nothing, Nothing)
+                pic.Dispose()
                 txt_more_bmp.Text = OpenFileDialog1.FileName
             Catch ex As Exception
             End Try
