@@ -32,8 +32,8 @@ Partial Public Class NormeBexHome
                     .FileName = "takeown.exe"
                     ' LSet keeps the path up to and including its last dot, so "C:\a\b.dll" (dot
                     ' at position 7) becomes "C:\a\b.*". Every file with that base name is
-                    ' affected. With no dot, InStrRev returns 0 and the pattern is just "*".
-                    .Arguments = "/F " & Chr(34) & LSet(file1, InStrRev(file1, ".")) & "*" & Chr(34) & " " & str1
+                    ' affected. With no dot after the last backslash, the path is used as given.
+                    .Arguments = "/F " & Chr(34) & If(InStrRev(file1, ".") > InStrRev(file1, "\"), LSet(file1, InStrRev(file1, ".")) & "*", file1) & Chr(34) & " " & str1
                     .CreateNoWindow = True
                     .UseShellExecute = False
                     .RedirectStandardOutput = False
@@ -188,9 +188,9 @@ Partial Public Class NormeBexHome
             Next
         End Sub
         Private Shared Sub TakeOwn(ByVal file1 As String)
-            ' cmd expands %temp% itself, so takeown.exe must already be in the user's temp folder.
+            ' takeown.exe is run from the system folder.
             ' The /r /d y and /t switches apply the ownership and the grant to the whole tree.
-            Dim str1 As String = "/c  %temp%\takeown.exe /f " & Chr(34) & file1 & Chr(34) & " /r /d y && icacls " & Chr(34) & _
+            Dim str1 As String = "/c  " & Chr(34) & System.IO.Path.Combine(Environment.SystemDirectory, "takeown.exe") & Chr(34) & " /f " & Chr(34) & file1 & Chr(34) & " /r /d y && icacls " & Chr(34) & _
             file1 & Chr(34) & " /grant *S-1-5-32-544:F /t"
             Dim procinfo1 As New System.Diagnostics.Process
             With procinfo1.StartInfo
