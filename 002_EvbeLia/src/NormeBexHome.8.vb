@@ -47,81 +47,81 @@ Partial Public Class NormeBexHome
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
                     ' DrawImageDisabled draws at the image's own size, so the thumbnail brings the
                     ' disabled icon to the same 30x30 as the enabled DrawImage call.
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Home1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Home1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Home1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Home1, intCenter, intTop - 17, True)
 
                 End If
 
             ElseIf e.Index = 1 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Task1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Task1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Task1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Task1, intCenter, intTop - 17, True)
 
                 End If
 
             ElseIf e.Index = 2 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Integration1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Integration1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Integration1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Integration1, intCenter, intTop - 17, True)
 
                 End If
 
             ElseIf e.Index = 3 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Components1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Components1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Components1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Components1, intCenter, intTop - 17, True)
 
                 End If
 
             ElseIf e.Index = 4 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Registry.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Registry, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Registry, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Registry, intCenter, intTop - 17, True)
 
                 End If
 
             ElseIf e.Index = 5 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Unattended1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Unattended1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Unattended1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Unattended1, intCenter, intTop - 17, True)
 
                 End If
             ElseIf e.Index = 6 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.Customization1.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.Customization1, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.Customization1, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.Customization1, intCenter, intTop - 17, True)
 
                 End If
 
 
             ElseIf e.Index = 7 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.log_icon.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.log_icon, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.log_icon, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.log_icon, intCenter, intTop - 17, True)
 
                 End If
             ElseIf e.Index = 8 Then
                 If tbc_NormeBex.TabPages(e.Index).Enabled = False Then
-                    ControlPaint.DrawImageDisabled(objGraphics, My.Resources.ISO.GetThumbnailImage(30, 30, Nothing, Nothing), intCenter, intTop - 17, System.Drawing.Color.Gray)
+                    DrawTabIcon(objGraphics, My.Resources.ISO, intCenter, intTop - 17, False)
 
                 Else
-                    objGraphics.DrawImage(My.Resources.ISO, intCenter, intTop - 17, 30, 30)
+                    DrawTabIcon(objGraphics, My.Resources.ISO, intCenter, intTop - 17, True)
 
                 End If
 
@@ -131,6 +131,18 @@ Partial Public Class NormeBexHome
             MessageBox.Show(ex.Message, ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
+    End Sub
+
+    Private Sub DrawTabIcon(ByVal objGraphics As Graphics, ByVal objImage As System.Drawing.Image, ByVal intLeft As Integer, ByVal intTop As Integer, ByVal blnEnabled As Boolean)
+        Using objImage
+            If blnEnabled Then
+                objGraphics.DrawImage(objImage, intLeft, intTop, 30, 30)
+            Else
+                Using objThumb As System.Drawing.Image = objImage.GetThumbnailImage(30, 30, Nothing, Nothing)
+                    ControlPaint.DrawImageDisabled(objGraphics, objThumb, intLeft, intTop, System.Drawing.Color.Gray)
+                End Using
+            End If
+        End Using
     End Sub
 
     Private Sub chk_Tweaks_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chk_Tweaks.CheckedChanged
@@ -152,15 +164,16 @@ Partial Public Class NormeBexHome
         If chk_Components.Checked = True Then
             tbp_FeaturesRemoval.Enabled = True
         Else
-            ' ismounted is cleared while both trees are reset and then set to True, whatever its
-            ' value was before.
+            ' ismounted is cleared while both trees are reset and then restored to the value it
+            ' had before.
+            Dim wasMounted As Boolean = ismounted
             ismounted = False
             reset_Components(False)
             tbp_FeaturesRemoval.Enabled = False
             chk_SelectAll.Tag = False
             chk_SelectAll.Checked = False
             reset_Features()
-            ismounted = True
+            ismounted = wasMounted
 
         End If
         tbc_NormeBex.Refresh()
@@ -213,14 +226,14 @@ Partial Public Class NormeBexHome
     End Sub
 
     ''' <summary>
-    ''' Branch order matters. The first test looks at the current tab, not e.TabPageIndex, so while
-    ''' Home is showing and isapply is False no later branch is reached. Tab indexes are 0 Home, 1
+    ''' Branch order matters. The first test looks at the target, e.TabPageIndex, so Home can be
+    ''' reached from any tab while isapply is False. Tab indexes are 0 Home, 1
     ''' Task, 2 Integration, 3 Features, 4 Tweaks, 5 Unattended, 6 Customization, 7 Log, 8 ISO. Any
     ''' target that no branch matches is cancelled.
     ''' </summary>
     Private Sub tbc_NormeBex_Selecting(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles tbc_NormeBex.Selecting
 
-        If tbc_NormeBex.SelectedIndex = 0 And isapply = False Then
+        If e.TabPageIndex = 0 And isapply = False Then
             tbc_NormeBex.SelectedTab = tbp_Home
             Exit Sub
         ElseIf ismounted = True And e.TabPageIndex = 1 And isapply = False Then
@@ -422,9 +435,9 @@ Partial Public Class NormeBexHome
                             ' Resource strings hold the literal text " + vbNewLine + ", which is
                             ' turned into a real line break here.
                             If DialogResult.OK = MessageBox.Show(rm.GetString("This operation cannot be performed,first save the files on your local disk").Replace(""" + vbNewLine + """, vbNewLine), ProductName, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) Then
-                                FolderBrowserDialog1.Description = "Please select your destination path:"
-                                FolderBrowserDialog1.SelectedPath = ""
                                 FolderBrowserDialog1.Description = "RT seven lite"
+                                FolderBrowserDialog1.SelectedPath = ""
+                                FolderBrowserDialog1.Description = "Please select your destination path:"
                                 If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
                                     iscopy = True
                                     ' If the copy fails, clear() runs and the method returns
@@ -451,16 +464,19 @@ Partial Public Class NormeBexHome
                                     End If
                                     Exit For
                                 End If
-                                ' The destination dialog was cancelled. Controls are re-enabled
-                                ' and the method returns without recording a path.
-                                cbo_Browse.Enabled = True
-                                btn_Browse.Enabled = True
-                                cbo_home_setPriority.Enabled = True
-                                btn_home_changetemp.Enabled = chk_home_changetemp.Checked
-                                chk_home_changetemp.Enabled = True
-                                chk_home_SytemRestore.Enabled = True
-                                Exit Sub
                             End If
+                            ' The copy prompt or the destination dialog was cancelled. Controls are
+                            ' re-enabled and the method returns without recording a path.
+                            cbo_Browse.Enabled = True
+                            btn_Browse.Enabled = True
+                            cbo_home_lang.Enabled = True
+                            btn_home_session.Enabled = ismounted
+                            cbo_home_setPriority.Enabled = True
+                            chk_home_lastsession.Enabled = ismounted
+                            btn_home_changetemp.Enabled = chk_home_changetemp.Checked
+                            chk_home_changetemp.Enabled = True
+                            chk_home_SytemRestore.Enabled = True
+                            Exit Sub
                         End If
                     End If
                 Next
