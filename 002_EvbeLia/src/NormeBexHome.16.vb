@@ -271,7 +271,7 @@ Partial Public Class NormeBexHome
             Dim line2 As String = inFile.ReadLine
             Dim separated_line_str As String()
 
-            Do
+            Do While line2 IsNot Nothing
                 separated_line_str = line2.Split("=")
                 If separated_line_str.Length > 1 Then
                     ' The wallpaper key is matched case-insensitively with surrounding spaces
@@ -307,7 +307,7 @@ Partial Public Class NormeBexHome
                     outFile.WriteLine(line2)
                 End If
                 line2 = inFile.ReadLine
-            Loop While Not line2 Is Nothing
+            Loop
 
             ' The writer and reader must be closed before the original is deleted and the temp
             ' file is copied back.
@@ -338,7 +338,11 @@ Partial Public Class NormeBexHome
             Dim AL() As String = {"dism", "internal", "oscdimg", "subinacl", "expand", "imagex", "reg"}
             For Each item_AL As String In AL
                 For Each ii As Process In Process.GetProcessesByName(item_AL)
-                    ii.Kill()
+                    Try
+                        ii.Kill()
+                    Catch ex As System.ComponentModel.Win32Exception
+                    Catch ex As InvalidOperationException
+                    End Try
                 Next
             Next
             regUnMount()

@@ -7,6 +7,7 @@ Partial Public Class NormeBexHome
         If extract.ShowDialog = Windows.Forms.DialogResult.OK Then
 
 
+            cbo_home_browse.Enabled = False
             cbo_Browse.Enabled = False
             btn_Browse.Enabled = False
             cbo_home_lang.Enabled = False
@@ -78,7 +79,26 @@ Partial Public Class NormeBexHome
             Loop While procinfo.WaitForExit(100) = False
 
             sw_ProgressBar.Stop()
+            cbo_home_browse.Enabled = True
+            Dim exitCode As Integer = procinfo.ExitCode
             procinfo.Close()
+            If exitCode <> 0 Then
+                pb_Home.Value = 0
+                lbl_Home_percentage.Text = ""
+                lbl_Home_RemaningTime.Text = ""
+                lbl_Home_Mounting.Visible = False
+                cbo_Browse.Enabled = True
+                btn_Browse.Enabled = True
+                cbo_home_lang.Enabled = True
+                btn_home_session.Enabled = ismounted
+                cbo_home_setPriority.Enabled = True
+                chk_home_lastsession.Enabled = ismounted
+                btn_home_changetemp.Enabled = chk_home_changetemp.Checked
+                chk_home_changetemp.Enabled = True
+                chk_home_SytemRestore.Enabled = True
+                MessageBox.Show("The image could not be extracted.", Me.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+                Exit Sub
+            End If
             lbl_Home_RemaningTime.Text = ""
             completeProgress(pb_Home, lbl_Home_percentage)
             pb_Home.Value = 0
@@ -118,13 +138,17 @@ Partial Public Class NormeBexHome
         If MessageBox.Show(rm.GetString("Are you sure want to close NormeBex?"), Me.ProductName, Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
             ' Processes are matched by name only, so every running process with one of these names
-            ' is killed.
+            ' is killed where it can be.
             Dim procName() As String = {"dism", "internal", "oscdimg", "subinacl", "expand", "imagex", "reg"}
 
             For Each procses As String In procName
                 Dim proc() As Process = Process.GetProcessesByName(procses)
                 For Each pr As Process In proc
-                    pr.Kill()
+                    Try
+                        pr.Kill()
+                    Catch ex As System.ComponentModel.Win32Exception
+                    Catch ex As InvalidOperationException
+                    End Try
 
                 Next
             Next
