@@ -9,8 +9,8 @@ Partial Public Class NormeBexHome
     ''' SubItems(1).Text differs from its Tag, so unchanged choices leave the hive untouched.
     ''' </summary>
     Private Sub Add_Reg_Desktop()
-        ' Any exception ends the whole method silently, so one failing setting skips every setting
-        ' after it in this list.
+        ' Any exception ends the whole method and is reported to the user, so one failing setting
+        ' skips every setting after it in this list.
         Try
             'Delete Default Context menus
             If Me.lv_Desktop.FindItemWithText("Remove Default Context Menus") IsNot Nothing Then
@@ -118,11 +118,11 @@ Partial Public Class NormeBexHome
                     If Me.lv_Desktop_Taskbar.FindItemWithText("Display Recently opened programs in the start menu").SubItems(1).Text.Trim = "Disable" Then
 
                         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
-                        registrykey1.SetValue("Start_TrackProgs", 1, RegistryValueKind.DWord)
+                        registrykey1.SetValue("Start_TrackProgs", 0, RegistryValueKind.DWord)
                         registrykey1.Close()
 
                         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex02\Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
-                        registrykey1.SetValue("Start_TrackProgs", 1, RegistryValueKind.DWord)
+                        registrykey1.SetValue("Start_TrackProgs", 0, RegistryValueKind.DWord)
                         registrykey1.Close()
                     End If
 
@@ -139,11 +139,11 @@ Partial Public Class NormeBexHome
 
 
                         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
-                        registrykey1.SetValue("Start_TrackDocs", 1, RegistryValueKind.DWord)
+                        registrykey1.SetValue("Start_TrackDocs", 0, RegistryValueKind.DWord)
                         registrykey1.Close()
 
                         registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex02\Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced")
-                        registrykey1.SetValue("Start_TrackDocs", 1, RegistryValueKind.DWord)
+                        registrykey1.SetValue("Start_TrackDocs", 0, RegistryValueKind.DWord)
                         registrykey1.Close()
 
                     End If
@@ -380,7 +380,7 @@ Partial Public Class NormeBexHome
                     If Me.lv_Desktop.FindItemWithText("Show Hidden Wallpapers and Themes").SubItems(1).Text.Trim = "Enable" Then
                         ' Only the NormeBex01 user hive receives these wallpaper and theme entries;
                         ' NormeBex02 is not written.
-                        registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Windows\CurrentVersion\Explorer\Wallpapers\KnownFolders\0\Windows Wallpapers\MergeFoldersp")
+                        registrykey1 = Registry.LocalMachine.CreateSubKey("NormeBex01\Software\Microsoft\Windows\CurrentVersion\Explorer\Wallpapers\KnownFolders\0\Windows Wallpapers\MergeFolders")
                         ' The folder or file path is the value name and the data is an empty
                         ' string, so each entry is just a named marker.
                         registrykey1.SetValue("%windir%\Globalization\MCT\MCT-AU\Wallpaper", (""), RegistryValueKind.String)
@@ -456,7 +456,7 @@ Partial Public Class NormeBexHome
             End If
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' registrykey1 is not local to this method. After a normal run it still refers to the
             ' last key, which was already closed above. This Close matters when an exception
