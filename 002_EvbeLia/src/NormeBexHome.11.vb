@@ -9,11 +9,6 @@ Imports System.Xml.XPath
 Partial Public Class NormeBexHome
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The ANSI entry point, so the URL is marshalled as an ANSI string.
-    ''' </summary>
-    Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Boolean
-
     Public Sub DownloadFile(ByVal uri As String, ByVal destFile As String)
         Dim NetVersion As String
         ' Nothing is downloaded or compared unless wininet reports that a connection can be made.

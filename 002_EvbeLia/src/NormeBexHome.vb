@@ -345,7 +345,7 @@ Partial Public Class NormeBexHome
     ''' which matches the A export named in Alias. The Boolean return is marshalled as a 4-byte
     ''' Win32 BOOL.
     ''' </summary>
-    Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Long, ByVal dwReserved As Long) As Boolean
+    Private Declare Function InternetCheckConnection Lib "wininet.dll" Alias "InternetCheckConnectionA" (ByVal lpszUrl As String, ByVal dwFlags As Integer, ByVal dwReserved As Integer) As Boolean
 
 #Region "Get OS Details"
     Public m_ImageName As String
