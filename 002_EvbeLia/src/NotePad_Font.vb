@@ -289,7 +289,7 @@ Public Class NotePad_Font
         If Me.chk_Notepad_Strikeout.Checked = True Then
             fSty = fSty + FontStyle.Strikeout
         End If
-        Select Case lb_Notepad_fontstyle.SelectedItem.ToString
+        Select Case Convert.ToString(lb_Notepad_fontstyle.SelectedItem)
             Case FONT_R
                 fSty = fSty + FontStyle.Regular
 
@@ -387,7 +387,7 @@ Public Class NotePad_Font
         Else
             lb_Notepad_font.SelectedItem = "Lucida Console"
             lb_Notepad_fontstyle.SelectedIndex = 0
-            lb_Notepad_size.SelectedItem = 10
+            lb_Notepad_size.SelectedItem = "10"
             chk_Notepad_Strikeout.Checked = False
             chk_Notepad_underline.Checked = False
         End If
