@@ -4,6 +4,7 @@ Public Class hotTracking_Checkbox
     Inherits CheckBox
 
     Private rich As RichTextBox
+    Private ownFont As Font
     ''' <summary>
     ''' Hover text goes to this box, which is kept only when the passed control is a RichTextBox.
     ''' </summary>
@@ -19,9 +20,12 @@ Public Class hotTracking_Checkbox
         ' The underline marks the hovered box; MouseLeave builds a plain font of the same family
         ' and size to undo it.
         temp = New Font(Font.FontFamily, Font.Size, FontStyle.Underline)
+        Dim old As Font = ownFont
+        ownFont = temp
         Me.Font = temp
+        If old IsNot Nothing Then old.Dispose()
         ' A box without a Tag leaves the text box as it was.
-        If Not DirectCast(sender, CheckBox).Tag Is Nothing Then
+        If Not DirectCast(sender, CheckBox).Tag Is Nothing AndAlso rich IsNot Nothing Then
             rich.Text = DirectCast(sender, CheckBox).Tag.ToString()
         End If
     End Sub
@@ -31,7 +35,10 @@ Public Class hotTracking_Checkbox
         DirectCast(sender, CheckBox).ForeColor = SystemColors.ControlText
         Dim temp As Font
         temp = New Font(Font.FontFamily, Font.Size)
+        Dim old As Font = ownFont
+        ownFont = temp
         Me.Font = temp
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
 End Class
