@@ -59,10 +59,13 @@ Public Class savefiles
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
     Private Sub deleteFiles(ByVal folder As String, ByVal key As String)
-        ' The pattern matches any name containing key, so "kbd.dll" also matches "xkbd.dll.bak".
+        ' The pattern matches any name containing key, so "kbd.dll" also matches "xkbd.dll.bak";
+        ' only names that begin with key and no longer listed entry are deleted.
         Dim folders() As String = IO.Directory.GetFiles(folder, "*" + key + "*")
         For Each dir As String In folders
-            IO.File.Delete(dir)
+            If ownsBackup(IO.Path.GetFileName(dir), key) Then
+                IO.File.Delete(dir)
+            End If
         Next
 
         Dim rootfolder As String() = IO.Directory.GetDirectories(folder, "*.*")
@@ -76,5 +79,14 @@ Public Class savefiles
         Next
 
     End Sub
+
+    Private Function ownsBackup(ByVal name As String, ByVal key As String) As Boolean
+        If Not name.StartsWith(key, StringComparison.OrdinalIgnoreCase) Then Return False
+        For Each item As Object In lb_securefiles_list.Items
+            Dim other As String = item.ToString
+            If other.Length > key.Length AndAlso name.StartsWith(other, StringComparison.OrdinalIgnoreCase) Then Return False
+        Next
+        Return True
+    End Function
 
 End Class
