@@ -5,7 +5,8 @@ Imports Xunit
 
 Public Class HivesTests
     ' Through the program's own code: load the image's hives, read the services list, change a service's start
-    ' type, the Menu Show Delay tweak, the desktop's context menus and the OEM manufacturer, write them as Commit
+    ' type, the Menu Show Delay tweak, the desktop's context menus, the Start menu's recent programs, Internet Explorer's
+    ' update check and the OEM manufacturer, write them as Commit
     ' does, unload, and find them in the hive files, the rest of each hive kept.
     <Fact>
     Public Sub ServiceAndTweakReachTheImageHives()
@@ -19,7 +20,7 @@ Public Class HivesTests
         form.ht_RegServices = New Hashtable
         Dim run = Sub(name As String) GetType(EvbeLia.NormeBexHome).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
         Dim list = Function(name As String) CType(GetType(EvbeLia.NormeBexHome).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), ListView)
-        For Each name In {"lv_Services", "lv_Desktop", "lv_Desktop_Taskbar", "txt_custombat_browse", "pic_general_Logo", "txt_General_Manufacturer",
+        For Each name In {"lv_Services", "lv_Desktop", "lv_Desktop_Taskbar", "lv_InternetExplorer", "txt_custombat_browse", "pic_general_Logo", "txt_General_Manufacturer",
                           "txt_General_SupportURL", "txt_General_Model", "txt_General_SupportsPhone", "txt_General_SupportsHour"}
             Dim control = GetType(EvbeLia.NormeBexHome).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
             control.SetValue(form, Activator.CreateInstance(control.PropertyType))
@@ -38,9 +39,12 @@ Public Class HivesTests
             Dim delay = list("lv_Desktop").Items.Add("Menu Show Delay")
             delay.SubItems.Add("100").Tag = "400"
             list("lv_Desktop").Items.Add("Remove Default Context Menus").SubItems.Add("Remove").Tag = "Keep"
+            list("lv_Desktop_Taskbar").Items.Add("Display Recently opened programs in the start menu").SubItems.Add("Disable").Tag = "Enable"
+            list("lv_InternetExplorer").Items.Add("No Update Checking").SubItems.Add("Enable").Tag = "Disable"
             GetType(EvbeLia.NormeBexHome).GetProperty("txt_General_Manufacturer", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form).Text = "Contoso Ünïcode ✓"
             run("Change_reg_services")
             run("Add_Reg_Desktop")
+            run("Add_reg_InternetExplorer")
             run("Add_reg_UnAttented")
         Finally
             run("regUnMount")
@@ -50,8 +54,12 @@ Public Class HivesTests
         Assert.Contains("ControlSet001\services\BITS\ImagePath=expand:%SystemRoot%\System32\svchost.exe -k netsvcs", system)
         Assert.Contains("ControlSet001\services\Dhcp\Start=int32:2", system)
         For Each user In {"Default", "Administrator"}
-            Assert.Contains("Control Panel\Desktop\MenuShowDelay=string:100", ReadHive(Path.Combine(image, "Users", user, "NTUSER.DAT")))
+            Dim ntuser = ReadHive(Path.Combine(image, "Users", user, "NTUSER.DAT"))
+            Assert.Contains("Control Panel\Desktop\MenuShowDelay=string:100", ntuser)
+            Assert.Contains("Software\Microsoft\Windows\CurrentVersion\Explorer\Advanced\Start_TrackProgs=int32:0", ntuser, StringComparer.OrdinalIgnoreCase)
         Next
+        ' Update checking is turned off for new users.
+        Assert.Contains("Software\Microsoft\Internet Explorer\Main\NoUpdateCheck=int32:1", ReadHive(Path.Combine(image, "Users", "Default", "NTUSER.DAT")), StringComparer.OrdinalIgnoreCase)
         Dim software = ReadHive(Path.Combine(image, "Windows", "System32", "config", "SOFTWARE"))
         Assert.Contains("Microsoft\Windows\CurrentVersion\OEMInformation\Manufacturer=string:Contoso Ünïcode ✓", software, StringComparer.OrdinalIgnoreCase)
         Assert.DoesNotContain("Classes\DesktopBackground\Shell\Display", software)
