@@ -159,6 +159,11 @@ Public Class IntegrationTests
 
             Assert.Equal({work & "driver/display.inf", "Display", "06/21/2010", "8.15.10.2189", "Contoso,NTx86"}, Row(Ctl(f, "lv_NewDriver"), 0))
             Assert.NotEqual(Drawing.Color.RosyBrown, Ctl(f, "lv_NewDriver").Items(0).BackColor)
+            ' An INF whose [Manufacturer] section holds nothing up to its end is read to its end.
+            Write(work & "driver/class.inf", "[Version]" & vbCrLf & "Class=Display" & vbCrLf & "[Manufacturer]" & vbCrLf & vbCrLf)
+            Dim reading = Threading.Tasks.Task.Run(Function() [Call](f, "getDriverInfo", work & "driver/class.inf"))
+            Assert.True(reading.Wait(10000), "the INF is read to its end")
+            Assert.Equal("Display", reading.Result(0))
             Assert.Equal({work & "lp.cab", "de-DE", "x86", "6.1.7601.17514"}, Row(Ctl(f, "lv_LanguagePacks"), 0))
             Assert.True(Ctl(f, "cbo_Regional_UILanguage").Items.Contains("de-DE"))
             Assert.False(File.Exists(work & "update.mum"))
