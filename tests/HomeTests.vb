@@ -102,8 +102,9 @@ Public Class HomeTests
     Public Sub TempFolderChoiceIsKeptInMyResourcesAcrossStarts()
         Dim f As New EvbeLia.NormeBexHome()
         Try
-            ' Commit stores temp when "Change temporary directory" is ticked, Nothing when it is not.
-            Ctl(f, "txt_home_changetemp").Text = root
+            ' Commit stores temp when "Change temporary directory" is ticked, Nothing when it is not. The folder is
+            ' typed without its closing separator.
+            Ctl(f, "txt_home_changetemp").Text = root.TrimEnd("/"c)
             Ctl(f, "chk_home_changetemp").Checked = True
             f.RT_TEMP_VALUE = f.temp
             Using started As New EvbeLia.NormeBexHome()
