@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Customization tab (J20) and the copy from removable media (J1), through the program's own handlers and the
+' Customization tab and the copy from removable media, through the program's own handlers and the
 ' customization part of Commit (14.vb: regMount, customization, Add_reg_Cusomization, regUnMount) on the test
 ' image, extracted as the mounted image. The program's dialogs are answered as a user would answer them.
 ' Paths use "\" as the program does, so run with MONO_IOMAP=all (.ci/run).
@@ -166,7 +166,7 @@ Public Class CustomizationTests
             Loop
             Assert.Equal({root & "RT_Mount\Program Files\Windows Sidebar\Gadgets", root & "RT_Mount\Program Files\Windows Sidebar\Gadgets"}, File.ReadAllLines(root & "opened.txt"))
 
-            ' J1: a setup folder on removable media is first copied to a local folder through Shell32.
+            ' A setup folder on removable media is first copied to a local folder through Shell32.
             [Call](f, "CopyDirectory", setup, root)
             Assert.True(File.Exists(root & Path.GetFileName(setup) & "/sources/install.wim"))
         Finally

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports Xunit
 
-' Features Removal tab (J16): the two trees, the removal at Commit, Secure files and the greyed tweak rows.
+' Features Removal tab: the two trees, the removal at Commit, Secure files and the greyed tweak rows.
 ' The form is built without Load (its startup checks end the process); the tables Load fills are given a few rows.
 ' Paths use "\" as the program does, so run with MONO_IOMAP=all (.ci/run).
 Public Class FeaturesTests

@@ -4,8 +4,8 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Home and Task tabs (J4, J8, J11): sessions, the temp-folder setting, the recommended presets.
-' The form is built without Load and set up as after an image is loaded (J1): mount folder, image languages, tweak rows.
+' Home and Task tabs: sessions, the temp-folder setting, the recommended presets.
+' The form is built without Load and set up as after an image is loaded: mount folder, image languages, tweak rows.
 ' Paths use "\" as the program does, so run with MONO_IOMAP=all (.ci/run).
 Public Class HomeTests
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "home_" & Guid.NewGuid.ToString("N")) & "/"

@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Loading an image and saving it back (J1, J21 step 12): NormeBexHome's own members on TestImage's setup folder.
+' Loading an image and saving it back: NormeBexHome's own members on TestImage's setup folder.
 ' The form is built without Load (its startup checks end the process). Paths use "\" as the program does, so run
 ' with MONO_IOMAP=all (.ci/run).
 Public Class ImageTests
@@ -93,7 +93,7 @@ Public Class ImageTests
         End Try
     End Sub
 
-    ' Home > Browse (J1) on Windows 7's own names: MountingImage loads image 2 with its installed driver listed, and a file
+    ' Home > Browse on Windows 7's own names: MountingImage loads image 2 with its installed driver listed, and a file
     ' the program writes under another spelling of a folder (copyIcon's "windows\system32") is committed under the image's own.
     <Fact>
     Public Sub ImageWithWindows7NamesLoadsWithItsDriversAndCommitsUnderItsOwnNames()

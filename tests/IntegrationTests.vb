@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' Integration tab (J12-J15) and its part of Commit (J21), through NormeBexHome's own handlers: an .msu update, an .inf
+' Integration tab and its part of Commit, through NormeBexHome's own handlers: an .msu update, an .inf
 ' driver, a .cab language pack (made here with gcab) and an installer are queued from their file dialogs, answered as a
 ' user types a path and presses Open, then Commit integrates them into TestImage's setup folder. The form is built
 ' without Load (its startup checks end the process). Paths use "\" as the program does, so run with MONO_IOMAP=all.

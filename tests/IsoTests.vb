@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
-' ISO-Bootable tab (J23-J28) through the program's own handler btn_iso_Browse_Click on a setup folder: make an ISO,
+' ISO-Bootable tab through the program's own handler btn_iso_Browse_Click on a setup folder: make an ISO,
 ' split install.wim across ISOs, burn to a stand-in recorder and erase it, and make a USB stick of the stand-in drive.
 ' The program's dialogs are answered in-process (Answer). Paths use "\" as the program does: run with MONO_IOMAP=all.
 Public Class IsoTests
