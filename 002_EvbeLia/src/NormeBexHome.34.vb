@@ -607,10 +607,9 @@ Partial Public Class NormeBexHome
                 lbl_ISO_Percentage.Visible = False
                 lbl_ISO_Timing.Visible = False
                 sw_ProgressBar.Stop()
-                Dim formatExitCode As Integer = procinfo.ExitCode
                 Try
                     'Creating Bootable USB
-                    If formatExitCode <> 0 Then Throw New Exception("Format exited with code " & formatExitCode.ToString)
+                    If procinfo.ExitCode <> 0 Then Throw New Exception("Format exited with code " & procinfo.ExitCode.ToString)
                     procinfo = New Process
                     increment = 1
                     With procinfo.StartInfo
