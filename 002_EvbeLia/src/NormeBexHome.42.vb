@@ -300,7 +300,6 @@ Partial Public Class NormeBexHome
             lbl.Text = pb.Value.ToString & "%"
             If pb.Value = 100 Then Exit Sub
             Application.DoEvents()
-            lbl.Text = pb.Value.ToString & "%"
             completeProgress(pb, lbl)
             lbl.Text = pb.Value.ToString() & "%"
             For iii As Integer = 0 To 20000
