@@ -167,7 +167,7 @@ Partial Public Class NormeBexHome
             s.WriteLine("Wallpaper position=" & cbo_Wallpaper_position.SelectedItem.ToString.Trim)
             ' Both the item count and the selection are checked here, so the line is written only
             ' when an item is selected.
-            If cbo_Themes_Frame.Items.Count > 0 Then If cbo_Themes_Frame.SelectedIndex <> -1 Then s.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
+            If cbo_Themes_Frame.Items.Count > 0 AndAlso cbo_Themes_Frame.SelectedIndex <> -1 Then s.WriteLine("Theme frame=" & cbo_Themes_Frame.SelectedItem.ToString)
             If Not Me.btn_Themes_sd.Tag Is Nothing Then
                 s.WriteLine("T_Set as default=" & btn_Themes_sd.Tag.ToString)
             End If
