@@ -42,7 +42,7 @@ Public NotInheritable Class WimApi
     Public Const CompressionXpress As Integer = 1
     '
     Public Const MountReadOnly As Integer = 1
-    Public Const MountReadWrite As Integer = 1
+    Public Const MountReadWrite As Integer = 0
     ''' <summary>
     ''' Each flag is a single bit, so flags are combined with Or and tested with And. For example,
     ''' FlagVerify Or FlagIndex = 96. The same value means different things depending on which call
