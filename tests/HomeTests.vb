@@ -98,6 +98,29 @@ Public Class HomeTests
         End Try
     End Sub
 
+    ' Commit keeps the choices in the image (RTSLCS.dll); mounting it again with the first task setting reads them back.
+    <Fact>
+    Public Sub PreviousStateKeptInTheImageIsReadBackAndAFailedWriteIsShown()
+        Dim f = Loaded(New EvbeLia.NormeBexHome())
+        Dim g = Loaded(New EvbeLia.NormeBexHome())
+        Try
+            Ctl(f, "cbo_General_SetupLanguage").SelectedItem = "fr-FR"
+            Ctl(f, "txt_customreg_browse").Text = root & "custom.reg"
+            Ctl(f, "txt_custombat_browse").Text = root & "custom.bat"
+            [Call](f, "Previous_state_write")
+            Assert.Contains("CustomBat=" & root & "custom.bat", File.ReadAllLines(root & "RT_Mount/Windows/System32/RTSLCS.dll"))
+            [Call](g, "Previous_state_Read")
+            Assert.Equal("fr-FR", Ctl(g, "cbo_General_SetupLanguage").SelectedItem)
+
+            ' A combo left without a choice stops the write, and the error is shown.
+            Ctl(f, "cbo_services_preset").SelectedIndex = -1
+            Answered(Sub() [Call](f, "Previous_state_write"))
+        Finally
+            f.Dispose() : g.Dispose()
+            Directory.Delete(root, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TempFolderChoiceIsKeptInMyResourcesAcrossStarts()
         Dim f As New EvbeLia.NormeBexHome()

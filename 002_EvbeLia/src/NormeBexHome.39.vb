@@ -11,7 +11,7 @@ Partial Public Class NormeBexHome
     ''' <summary>
     ''' Writes every user choice to a plain-text settings file inside the mounted image. Section
     ''' headers are in square brackets and each entry is a key=value line. Any exception stops the
-    ''' write silently, so the file keeps only the lines written before the failure.
+    ''' write and its message is shown, so the file keeps only the lines written before the failure.
     ''' </summary>
     Private Sub Previous_state_write()
         Dim fs As FileStream = Nothing
@@ -70,7 +70,7 @@ Partial Public Class NormeBexHome
             s.WriteLine(getListviewInof_to_inf(Me.lv_MediaCenter, False))
 
             s.WriteLine("CustomReg=" & txt_customreg_browse.Text.Trim)
-            s.WriteLine("CustomBat=" & txt_customreg_browse.Text.Trim)
+            s.WriteLine("CustomBat=" & txt_custombat_browse.Text.Trim)
             s.WriteLine("[Un-Attended]")
             ' The five key parts are joined with "$". For example, parts ABCDE, FGHIJ, KLMNO,
             ' PQRST and UVWXY give "productkey=ABCDE$FGHIJ$KLMNO$PQRST$UVWXY". Only the first part
@@ -273,7 +273,7 @@ Partial Public Class NormeBexHome
                 s.WriteLine("VolumeLabel=" & txt_HDD_label.Text.Trim)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             If Not fs Is Nothing Then fs.Close()
         End Try

@@ -202,7 +202,7 @@ Partial Public Class NormeBexHome
                     ElseIf input.ToLower.Contains("select this version on install=") Then
                         chk_General_ECVN.Checked = input.Split("=")(1).Trim()
                     ElseIf input.ToLower.Contains("setup language=") Then
-                        cbo_ControlPanel_View.SelectedItem = input.Split("=")(1).Trim()
+                        cbo_General_SetupLanguage.SelectedItem = input.Split("=")(1).Trim()
 
                     ElseIf input.ToLower.Contains("manufacturer=") Then
                         txt_General_Manufacturer.Text = input.Split("=")(1).Trim
