@@ -50,8 +50,11 @@ Public Class TweaksTests
                 f.ht_Explorer_VE(row) = row
             Next
             Run(f, "loadVisualEffects")
-            ' The Task tab's "Tweaked" preset sets UAC, anti-spyware and the rows it names.
+            ' The Task tab's "Tweaked" preset sets UAC, anti-spyware and the rows and components it names.
+            Dim pictures = Ctl(f, "tv_PermanentlyRemove").Nodes.Add("Sample Pictures", "Sample Pictures")
             Dim preset As New EvbeLia.Recommended_settings(2)
+            pictures.Remove()
+            Assert.True(pictures.Checked)
             Assert.Equal("Disable", Ctl(f, "lv_System").FindItemWithText("Beep Sound").SubItems(1).Text)
             Ctl(f, "cbo_Security_WindowsFirewall").SelectedItem = "Disable"
             ' The NotePad_Font dialog's choice, as left by OK and "Save settings".
