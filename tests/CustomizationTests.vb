@@ -123,6 +123,9 @@ Public Class CustomizationTests
             Dim sounds As ListView = Ctl(f, "lv_mediasounds"), editor As ComboBox = Ctl(f, "cbo_Mediasounds")
             sounds.Handle.ToString()
             Dim ding = sounds.Items(0), at = ding.SubItems(2).Bounds
+            ' A column resized after a right-click on a gadget row (whose menu keeps that row) leaves the combo alone.
+            [Call](f, "lv_Gadgets_MouseClick", Nothing, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+            [Call](f, "lv_mediasounds_ColumnWidthChanging", sounds, New ColumnWidthChangingEventArgs(1, 200))
             [Call](f, "lv_mediasounds_MouseUp", sounds, New MouseEventArgs(MouseButtons.Left, 1, at.X + 2, at.Y + 2, 0))
             Assert.Equal("Default", editor.SelectedItem)
             Answer(f, Sub() Assert.Throws(Of TypeLoadException)(Sub() editor.SelectedItem = "Custom..."), src & "ding.wav")

@@ -333,7 +333,7 @@ Partial Public Class NormeBexHome
     ''' because the combo is placed in the parent's coordinates.
     ''' </summary>
     Private Sub lv_mediasounds_ColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles lv_mediasounds.ColumnWidthChanging
-        If Not myServiceitem Is Nothing Then
+        If Not myServiceitem Is Nothing AndAlso myServiceitem.ListView Is lv_mediasounds Then
             Dim r As Rectangle = myServiceitem.SubItems(2).Bounds
             r.X += lv_mediasounds.Left
             r.Y += lv_mediasounds.Top
@@ -408,8 +408,15 @@ Partial Public Class NormeBexHome
                 wmp.Open(FileNameURL)
                 ' MediaPlayer.Open returns before the file is loaded, and NaturalDuration has no
                 ' TimeSpan until it is. This loop keeps pumping the UI message queue until a
-                ' duration is known, so the range check below can read it.
-                Do : Application.DoEvents() : Loop While Not wmp.NaturalDuration.HasTimeSpan
+                ' duration is known, so the range check below can read it. A file the player cannot
+                ' open never gets one, so the wait ends after 10 seconds and the row is left as it was.
+                Dim opened As Date = Now
+                Do : Application.DoEvents() : Loop While Not wmp.NaturalDuration.HasTimeSpan And Now < opened.AddSeconds(10)
+                If Not wmp.NaturalDuration.HasTimeSpan Then
+                    wmp.Close()
+                    MessageBox.Show("The wav file could not be opened.", Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Exit Sub
+                End If
                 ' Column 1 holds the allowed duration in seconds as "min-max", taken from the
                 ' ht_MediaSounds value. Only a value that splits into exactly two parts is
                 ' checked. Any other value assigns nothing and leaves the editor open.
