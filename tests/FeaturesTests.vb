@@ -140,7 +140,12 @@ Public Class FeaturesTests
             Loop
             Assert.NotNull(f.check_wimgapi)
             [Call](f, "permanentlyremove_services")
+            ' A backup that cannot be put back (this image has no Fonts folder) is reported and RT_Backup is kept.
+            File.WriteAllText(root & "RT_Backup/arial.ttf", "x")
+            AddHandler Application.Idle, notFound
             [Call](f, "Copysecurefiles")
+            RemoveHandler Application.Idle, notFound
+            Assert.True(File.Exists(root & "RT_Backup/arial.ttf"))
 
             For Each gone In {"Windows/System32/calc.exe", "Windows/System32/en-US/calc.exe.mui", "Program Files/Microsoft Games/Chess", "Windows/inf/1394.inf",
                               "Windows/System32/DriverStore/FileRepository/1394.inf_x86_neutral_1", "Windows/winsxs/x86_microsoft-windows-s..iuminboxgames-chess_31bf3856ad364e35_6.1.7600.16385_none"}

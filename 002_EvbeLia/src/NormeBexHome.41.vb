@@ -322,9 +322,10 @@ Partial Public Class NormeBexHome
     ''' <summary>
     ''' Restores RT_Backup into the mounted image and then deletes RT_Backup, so each backup is
     ''' applied once. Fonts go to Fonts, other files to System32, and the "64" folder goes to
-    ''' SysWOW64 for 64-bit images.
+    ''' SysWOW64 for 64-bit images. A file that fails to copy is reported and RT_Backup is kept.
     ''' </summary>
     Private Sub Copysecurefiles()
+        Dim failed As Boolean = False
         If IO.Directory.Exists(temp + "RT_Backup") Then
             For Each x As String In IO.Directory.GetFiles(temp + "RT_Backup", "*.*")
                 Dim dirinfo() As String = x.Split("\")
@@ -339,6 +340,8 @@ Partial Public Class NormeBexHome
                         System.IO.File.Copy(x, temp + "RT_Mount\windows\system32\" + dirinfo(dirinfo.Length - 1), True)
                     End If
                 Catch ex As Exception
+                    failed = True
+                    MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             Next
             For Each x As String In IO.Directory.GetDirectories(temp + "RT_Backup", "*.*")
@@ -366,6 +369,8 @@ Partial Public Class NormeBexHome
                             Filex.Exists(temp + "RT_Mount\windows\syswow64\" + dirinfo(dirinfo.Length - 1))
                             System.IO.File.Copy(x, temp + "RT_Mount\windows\syswow64\" + dirinfo(dirinfo.Length - 1), True)
                         Catch ex As Exception
+                            failed = True
+                            MessageBox.Show(ex.Message, Me.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     Next
               
@@ -405,8 +410,8 @@ Partial Public Class NormeBexHome
                     IO.File.Delete(Application.StartupPath + "\backup\backup.txt")
                 End If
             End If
-            ' Runs after every copy above, so files that failed to copy are lost with the folder.
-            IO.Directory.Delete(temp + "RT_Backup", True)
+            ' Runs after every copy above; a failed copy keeps the folder, so that backup is not lost.
+            If Not failed Then IO.Directory.Delete(temp + "RT_Backup", True)
         End If
     End Sub
 
